@@ -22,10 +22,10 @@ Public Class FrmAlert
     End Sub
 
     Private Sub FrmCalendar_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        GP.function = 101
+        CodePosition = 101
 
         ' Only "IT" and "ES" have their own calendar culture. Any other language code gets en-US.
-        Select Case GP.LoadedOptions.Lang
+        Select Case My.Settings.Lang
             Case "IT"
                 Me.MonthCalendar1.Culture = New System.Globalization.CultureInfo("it-IT")
             Case "ES"
@@ -39,7 +39,7 @@ Public Class FrmAlert
         Me.Left = ParentForm.Left + ParentForm.Width + 10
         ' If the pop-up would run past the screen width, it moves to the left of the note instead,
         ' with the same 10 pixel gap.
-        If Me.Right > GP.screen_width Then
+        If Me.Right > Screen1Primary Then
             Me.Left = ParentForm.Left - Me.Width - 10
         End If
         Me.SetValues()
@@ -96,7 +96,7 @@ Public Class FrmAlert
     End Sub
 
     Private Sub TxtKeyReleased_txtOre(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtOre.KeyUp
-        GP.function = 102
+        CodePosition = 102
 
         Dim Carattere As Integer
         Carattere = e.KeyValue
@@ -121,27 +121,27 @@ Public Class FrmAlert
         End If
         If (IsNumeric(TextTest) = False) Then
             ErroreVisibile_Ora = True
-            GP.error_form.PicBox.Image = SystemIcons.Information.ToBitmap
-            GP.error_form.LblInfo.Text = GC.error5
+            FrmError.PictureBox1.Image = SystemIcons.Information.ToBitmap
+            FrmError.lblErrorText.Text = ResStrings.error5
 
-            GP.error_form.ShowDialog()
-            GP.error_form.Dispose()
+            FrmError.ShowDialog()
+            FrmError.Dispose()
             Me.txtOre.Text = String.Empty
             Me.txtOre.Select()
             Exit Sub
         End If
 
-        GP.function = 103
+        CodePosition = 103
 
         Dim NO As Integer
         NO = TextTest
         If NO < 0 OrElse NO > 23 Then
             ErroreVisibile_Ora = True
-            GP.error_form.PicBox.Image = SystemIcons.Information.ToBitmap
-            GP.error_form.LblInfo.Text = GC.error5
+            FrmError.PictureBox1.Image = SystemIcons.Information.ToBitmap
+            FrmError.lblErrorText.Text = ResStrings.error5
 
-            GP.error_form.ShowDialog()
-            GP.error_form.Dispose()
+            FrmError.ShowDialog()
+            FrmError.Dispose()
             Me.txtOre.Text = String.Empty
             Me.txtOre.Select()
             Exit Sub
@@ -177,7 +177,7 @@ Public Class FrmAlert
     End Sub
 
     Private Sub TextBox2_KeyReleased(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtMinuti.KeyUp
-        GP.function = 104
+        CodePosition = 104
 
         Dim Carattere As Integer
         Carattere = e.KeyValue
@@ -193,7 +193,7 @@ Public Class FrmAlert
         End Select
 
         ' The minutes check does nothing while the shared error form is visible.
-        If GP.error_form.Visible = True Then Exit Sub
+        If FrmError.Visible = True Then Exit Sub
 
         Dim TextTest As String
         TextTest = txtMinuti.Text
@@ -204,28 +204,28 @@ Public Class FrmAlert
         End If
         If (IsNumeric(TextTest) = False) Then
             ErroreVisibile_Min = True
-            GP.error_form.PicBox.Image = SystemIcons.Information.ToBitmap
-            GP.error_form.LblInfo.Text = GC.error7
+            FrmError.PictureBox1.Image = SystemIcons.Information.ToBitmap
+            FrmError.lblErrorText.Text = ResStrings.error7
 
-            GP.error_form.ShowDialog()
-            GP.error_form.Dispose()
+            FrmError.ShowDialog()
+            FrmError.Dispose()
             Me.txtMinuti.Text = String.Empty
             Me.txtMinuti.Select()
             Exit Sub
         End If
 
-        GP.function = 105
+        CodePosition = 105
 
         Dim NO As Integer
         NO = TextTest
 
         If NO < 0 OrElse NO > 59 Then
             ErroreVisibile_Min = True
-            GP.error_form.PicBox.Image = SystemIcons.Information.ToBitmap
-            GP.error_form.LblInfo.Text = GC.error7
+            FrmError.PictureBox1.Image = SystemIcons.Information.ToBitmap
+            FrmError.lblErrorText.Text = ResStrings.error7
 
-            GP.error_form.ShowDialog()
-            GP.error_form.Dispose()
+            FrmError.ShowDialog()
+            FrmError.Dispose()
             Me.txtMinuti.Text = String.Empty
             Me.txtMinuti.Select()
             Exit Sub
@@ -241,7 +241,7 @@ Public Class FrmAlert
 
 #Region " Button - O.K."
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        GP.function = 106
+        CodePosition = 106
 
         ' Empty boxes become 0 so the Date constructor below gets hour or minute 0.
         If Me.txtOre.Text = String.Empty Then
@@ -256,20 +256,20 @@ Public Class FrmAlert
         ' The typed text is converted to Integer. Seconds are always 0.
         Dim dataora As Date = New Date(Giorno.Year, Giorno.Month, Giorno.Day, Me.txtOre.Text, Me.txtMinuti.Text, 0, 0, DateTimeKind.Local)
 
-        GP.function = 107
+        CodePosition = 107
 
         ' If the time is in the past, Yes moves it to the current minute, e.g. 14:37:52 becomes
         ' 14:37:00. Any other answer reloads the note's values and leaves the pop-up open.
         If dataora < Now Then
-            GP.error_form.PicBox.Image = SystemIcons.Information.ToBitmap
-            GP.error_form.LblInfo.Text = dataora.ToString(GP.LoadedOptions.FormatoDate, System.Globalization.CultureInfo.InvariantCulture) & _
-            GC.error9 & _
+            FrmError.PictureBox1.Image = SystemIcons.Information.ToBitmap
+            FrmError.lblErrorText.Text = dataora.ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture) & _
+            ResStrings.error9 & _
             dataora.ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) & _
-            GC.error10
+            ResStrings.error10
 
             Dim risposta As System.Windows.Forms.DialogResult
 
-            risposta = GP.alert_OverTimeTask_form.ShowDialog
+            risposta = FrmConferma.ShowDialog
             Select Case risposta
                 Case DialogResult.Yes
                     dataora = New Date(Now.Year, Now.Month, Now.Day, Now.Hour, Now.Minute, 0, 0, DateTimeKind.Local)
@@ -277,30 +277,30 @@ Public Class FrmAlert
                     Me.SetValues()
                     Exit Sub
             End Select
-            GP.alert_OverTimeTask_form.Dispose()
+            FrmConferma.Dispose()
 
         End If
 
-        ' A parent name outside Sticky1 to Sticky9 sets no reminder, but the pop-up still closes.
+        ' A parent name outside FrmPanel1 to FrmPanel9 sets no reminder, but the pop-up still closes.
         Select Case ParentForm.Name
-            Case "Sticky1"
-                GP.sticky1.SetAlertTime(dataora)
-            Case "Sticky2"
-                GP.sticky2.SetAlertTime(dataora)
-            Case "Sticky3"
-                GP.sticky3.SetAlertTime(dataora)
-            Case "Sticky4"
-                GP.sticky4.SetAlertTime(dataora)
-            Case "Sticky5"
-                GP.sticky5.SetAlertTime(dataora)
-            Case "Sticky6"
-                GP.sticky6.SetAlertTime(dataora)
-            Case "Sticky7"
-                GP.sticky7.SetAlertTime(dataora)
-            Case "Sticky8"
-                GP.sticky8.SetAlertTime(dataora)
-            Case "Sticky9"
-                GP.sticky9.SetAlertTime(dataora)
+            Case "FrmPanel1"
+                FrmPanel1.G_Update_ora_panel(dataora)
+            Case "FrmPanel2"
+                FrmPanel2.G_Update_ora_panel(dataora)
+            Case "FrmPanel3"
+                FrmPanel3.G_Update_ora_panel(dataora)
+            Case "FrmPanel4"
+                FrmPanel4.G_Update_ora_panel(dataora)
+            Case "FrmPanel5"
+                FrmPanel5.G_Update_ora_panel(dataora)
+            Case "FrmPanel6"
+                FrmPanel6.G_Update_ora_panel(dataora)
+            Case "FrmPanel7"
+                FrmPanel7.G_Update_ora_panel(dataora)
+            Case "FrmPanel8"
+                FrmPanel8.G_Update_ora_panel(dataora)
+            Case "FrmPanel9"
+                FrmPanel9.G_Update_ora_panel(dataora)
         End Select
 
         Me.Close()
@@ -378,44 +378,44 @@ Public Class FrmAlert
     ''' e.g. "14:30" gives "14" and "30".
     ''' </summary>
     Private Sub SetValues()
-        GP.function = 108
+        CodePosition = 108
         Select Case ParentForm.Name
-            Case "Sticky1"
-                Me.cmbData.Text = GP.sticky1.Label1.Text
-                Me.txtOre.Text = GP.sticky1.Label5.Text.Substring(0, 2)
-                Me.txtMinuti.Text = GP.sticky1.Label5.Text.Substring(3, 2)
-            Case "Sticky2"
-                Me.cmbData.Text = GP.sticky2.Label1.Text
-                Me.txtOre.Text = GP.sticky2.Label5.Text.Substring(0, 2)
-                Me.txtMinuti.Text = GP.sticky2.Label5.Text.Substring(3, 2)
-            Case "Sticky3"
-                Me.cmbData.Text = GP.sticky3.Label1.Text
-                Me.txtOre.Text = GP.sticky3.Label5.Text.Substring(0, 2)
-                Me.txtMinuti.Text = GP.sticky3.Label5.Text.Substring(3, 2)
-            Case "Sticky4"
-                Me.cmbData.Text = GP.sticky4.Label1.Text
-                Me.txtOre.Text = GP.sticky4.Label5.Text.Substring(0, 2)
-                Me.txtMinuti.Text = GP.sticky4.Label5.Text.Substring(3, 2)
-            Case "Sticky5"
-                Me.cmbData.Text = GP.sticky5.Label1.Text
-                Me.txtOre.Text = GP.sticky5.Label5.Text.Substring(0, 2)
-                Me.txtMinuti.Text = GP.sticky5.Label5.Text.Substring(3, 2)
-            Case "Sticky6"
-                Me.cmbData.Text = GP.sticky6.Label1.Text
-                Me.txtOre.Text = GP.sticky6.Label5.Text.Substring(0, 2)
-                Me.txtMinuti.Text = GP.sticky6.Label5.Text.Substring(3, 2)
-            Case "Sticky7"
-                Me.cmbData.Text = GP.sticky7.Label1.Text
-                Me.txtOre.Text = GP.sticky7.Label5.Text.Substring(0, 2)
-                Me.txtMinuti.Text = GP.sticky7.Label5.Text.Substring(3, 2)
-            Case "Sticky8"
-                Me.cmbData.Text = GP.sticky8.Label1.Text
-                Me.txtOre.Text = GP.sticky8.Label5.Text.Substring(0, 2)
-                Me.txtMinuti.Text = GP.sticky8.Label5.Text.Substring(3, 2)
-            Case "Sticky9"
-                Me.cmbData.Text = GP.sticky9.Label1.Text
-                Me.txtOre.Text = GP.sticky9.Label5.Text.Substring(0, 2)
-                Me.txtMinuti.Text = GP.sticky9.Label5.Text.Substring(3, 2)
+            Case "FrmPanel1"
+                Me.cmbData.Text = FrmPanel1.lblData.Text
+                Me.txtOre.Text = FrmPanel1.lblOra.Text.Substring(0, 2)
+                Me.txtMinuti.Text = FrmPanel1.lblOra.Text.Substring(3, 2)
+            Case "FrmPanel2"
+                Me.cmbData.Text = FrmPanel2.lblData.Text
+                Me.txtOre.Text = FrmPanel2.lblOra.Text.Substring(0, 2)
+                Me.txtMinuti.Text = FrmPanel2.lblOra.Text.Substring(3, 2)
+            Case "FrmPanel3"
+                Me.cmbData.Text = FrmPanel3.lblData.Text
+                Me.txtOre.Text = FrmPanel3.lblOra.Text.Substring(0, 2)
+                Me.txtMinuti.Text = FrmPanel3.lblOra.Text.Substring(3, 2)
+            Case "FrmPanel4"
+                Me.cmbData.Text = FrmPanel4.lblData.Text
+                Me.txtOre.Text = FrmPanel4.lblOra.Text.Substring(0, 2)
+                Me.txtMinuti.Text = FrmPanel4.lblOra.Text.Substring(3, 2)
+            Case "FrmPanel5"
+                Me.cmbData.Text = FrmPanel5.lblData.Text
+                Me.txtOre.Text = FrmPanel5.lblOra.Text.Substring(0, 2)
+                Me.txtMinuti.Text = FrmPanel5.lblOra.Text.Substring(3, 2)
+            Case "FrmPanel6"
+                Me.cmbData.Text = FrmPanel6.lblData.Text
+                Me.txtOre.Text = FrmPanel6.lblOra.Text.Substring(0, 2)
+                Me.txtMinuti.Text = FrmPanel6.lblOra.Text.Substring(3, 2)
+            Case "FrmPanel7"
+                Me.cmbData.Text = FrmPanel7.lblData.Text
+                Me.txtOre.Text = FrmPanel7.lblOra.Text.Substring(0, 2)
+                Me.txtMinuti.Text = FrmPanel7.lblOra.Text.Substring(3, 2)
+            Case "FrmPanel8"
+                Me.cmbData.Text = FrmPanel8.lblData.Text
+                Me.txtOre.Text = FrmPanel8.lblOra.Text.Substring(0, 2)
+                Me.txtMinuti.Text = FrmPanel8.lblOra.Text.Substring(3, 2)
+            Case "FrmPanel9"
+                Me.cmbData.Text = FrmPanel9.lblData.Text
+                Me.txtOre.Text = FrmPanel9.lblOra.Text.Substring(0, 2)
+                Me.txtMinuti.Text = FrmPanel9.lblOra.Text.Substring(3, 2)
         End Select
         Me.txtOre.Select()
     End Sub
@@ -424,7 +424,7 @@ Public Class FrmAlert
         Dim D As Date = CDate(e.Date)
         ' This is written with the note's date format and the invariant culture, and OK parses it
         ' back with CDate.
-        Me.cmbData.Text = D.ToString(GP.LoadedOptions.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
+        Me.cmbData.Text = D.ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
         Me.MonthCalendar1.Visible = False
         Me.txtOre.Select()
     End Sub

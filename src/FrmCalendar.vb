@@ -3,11 +3,11 @@ Public Class FrmCalendar
     Private idRecur As Integer() = New Integer(-1) {}
 
     Private Sub FrmCalendar_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' g_intCaller records the step reached, and the error messages below include it.
-        g_intCaller = 110
+        ' CodePosition records the step reached, and the error messages below include it.
+        CodePosition = 110
         Try
-            Me.Icon = modSubs.RecuperaIcono
-            Dim lang As String = clsAlarmStickies2.VariablesGlobales.Lang
+            Me.Icon = My.Resources.Icona1
+            Dim lang As String = My.Settings.Lang
             Dim CultureInfo As String
             ' Any other language code falls back to Spanish.
             If lang = "CA" Then
@@ -23,12 +23,12 @@ Public Class FrmCalendar
             Me.MonthCalendar2.Culture = New System.Globalization.CultureInfo(CultureInfo)
             Me.MonthCalendar3.Culture = New System.Globalization.CultureInfo(CultureInfo)
             CultureInfo = Nothing
-            g_intCaller = 111
+            CodePosition = 111
             ' Formatted with the invariant culture, so the text follows FormatoDate alone and not
             ' the calendar language chosen above.
-            Me.MonthCalendar1.Footer.Text = Today.ToString(clsAlarmStickies2.VariablesGlobales.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
-            Me.MonthCalendar2.Footer.Text = Today.ToString(clsAlarmStickies2.VariablesGlobales.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
-            Me.MonthCalendar3.Footer.Text = Today.ToString(clsAlarmStickies2.VariablesGlobales.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
+            Me.MonthCalendar1.Footer.Text = Today.ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
+            Me.MonthCalendar2.Footer.Text = Today.ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
+            Me.MonthCalendar3.Footer.Text = Today.ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
             ' AddMonths carries the year over, so in January this calendar shows December of the
             ' previous year.
             Me.MonthCalendar1.ActiveMonth.Month = Today.AddMonths(-1).Month
@@ -67,7 +67,7 @@ Public Class FrmCalendar
                 Me.MonthCalendar3.Footer.TextColor = System.Drawing.Color.Linen
             End If
 
-            g_intCaller = 112
+            CodePosition = 112
             Try
                 ' Runs the scroll handler with the slider at its starting value 0 to set the three
                 ' months. Errors here are swallowed so the form still opens.
@@ -78,14 +78,14 @@ Public Class FrmCalendar
             End Try
 
         Catch ex As NotSupportedException
-            FrmError.ErrLabel.Image = SystemIcons.Error.ToBitmap
-            FrmError.ErrCode.Text = "No está soportado el nuevo formato para el invariant culture. Código:" & g_intCaller.ToString & "- " & ex.Message.ToString
+            FrmError.PictureBox1.Image = SystemIcons.Error.ToBitmap
+            FrmError.lblErrorText.Text = "No está soportado el nuevo formato para el invariant culture. Código:" & CodePosition.ToString & "- " & ex.Message.ToString
             FrmError.ShowDialog()
             FrmError.Dispose()
             Me.Close()
         Catch ex As Exception
-            FrmError.ErrLabel.Image = SystemIcons.Error.ToBitmap
-            FrmError.ErrCode.Text = "No está soportado el nuevo formato para el invariant culture. Código:" & g_intCaller.ToString & "- " & ex.Message.ToString
+            FrmError.PictureBox1.Image = SystemIcons.Error.ToBitmap
+            FrmError.lblErrorText.Text = "No está soportado el nuevo formato para el invariant culture. Código:" & CodePosition.ToString & "- " & ex.Message.ToString
             FrmError.ShowDialog()
             FrmError.Dispose()
             Me.Close()
@@ -95,7 +95,7 @@ Public Class FrmCalendar
     End Sub
 
     Private Sub TrackBar1_Scroll(sender As Object, e As EventArgs) Handles TrackBar1.Scroll
-        g_intCaller = 113
+        CodePosition = 113
         SuspendLayout()
         '' Calendario Anterior
         Me.MonthCalendar1.ActiveMonth.Month = Today.AddMonths(TrackBar1.Value - 1).Month
@@ -142,42 +142,42 @@ Public Class FrmCalendar
     End Sub
 
     Private Shared Sub OpenLittleTreatyCustomized(paramDate As DateTime)
-        g_intCaller = 114
-        g_TratadoType = 4
+        CodePosition = 114
+        LaunchFromWhere = 4
         ' The first of the nine sticky windows that is hidden is used. When all nine are visible,
         ' the click opens nothing.
-        If (Not FrmSticky.Visible) Then
-            FrmSticky.ResetFrmOldTreaty(paramDate)
-            FrmSticky.Show()
-        ElseIf (Not frmSticky2.Visible) Then
-            frmSticky2.ResetFrmOldTreaty(paramDate)
-            frmSticky2.Show()
-        ElseIf (Not frmSticky3.Visible) Then
-            frmSticky3.ResetFrmOldTreaty(paramDate)
-            frmSticky3.Show()
-        ElseIf (Not frmSticky4.Visible) Then
-            frmSticky4.ResetFrmOldTreaty(paramDate)
-            frmSticky4.Show()
-        ElseIf (Not frmSticky5.Visible) Then
-            frmSticky5.ResetFrmOldTreaty(paramDate)
-            frmSticky5.Show()
-        ElseIf (Not frmSticky6.Visible) Then
-            frmSticky6.ResetFrmOldTreaty(paramDate)
-            frmSticky6.Show()
-        ElseIf (Not frmSticky7.Visible) Then
-            frmSticky7.ResetFrmOldTreaty(paramDate)
-            frmSticky7.Show()
-        ElseIf (Not frmSticky8.Visible) Then
-            frmSticky8.ResetFrmOldTreaty(paramDate)
-            frmSticky8.Show()
-        ElseIf (Not frmSticky9.Visible) Then
-            frmSticky9.ResetFrmOldTreaty(paramDate)
-            frmSticky9.Show()
+        If (Not FrmPanel1.Visible) Then
+            FrmPanel1.SetNoAlarm(paramDate)
+            FrmPanel1.Show()
+        ElseIf (Not FrmPanel2.Visible) Then
+            FrmPanel2.SetNoAlarm(paramDate)
+            FrmPanel2.Show()
+        ElseIf (Not FrmPanel3.Visible) Then
+            FrmPanel3.SetNoAlarm(paramDate)
+            FrmPanel3.Show()
+        ElseIf (Not FrmPanel4.Visible) Then
+            FrmPanel4.SetNoAlarm(paramDate)
+            FrmPanel4.Show()
+        ElseIf (Not FrmPanel5.Visible) Then
+            FrmPanel5.SetNoAlarm(paramDate)
+            FrmPanel5.Show()
+        ElseIf (Not FrmPanel6.Visible) Then
+            FrmPanel6.SetNoAlarm(paramDate)
+            FrmPanel6.Show()
+        ElseIf (Not FrmPanel7.Visible) Then
+            FrmPanel7.SetNoAlarm(paramDate)
+            FrmPanel7.Show()
+        ElseIf (Not FrmPanel8.Visible) Then
+            FrmPanel8.SetNoAlarm(paramDate)
+            FrmPanel8.Show()
+        ElseIf (Not FrmPanel9.Visible) Then
+            FrmPanel9.SetNoAlarm(paramDate)
+            FrmPanel9.Show()
         End If
     End Sub
 
     Private Sub Recurrencies()
-        g_intCaller = 117
+        CodePosition = 117
         ' Both arrays start empty, so with no recurrence data this returns before touching the
         ' calendars. idRecur must be at least as long as dateRecur, because it is read at the same
         ' index.
@@ -216,17 +216,17 @@ Public Class FrmCalendar
     End Sub
 
     Private Sub OpenRecurrencies(sender As Object, e As EventArgs) Handles btnRecurrences.Click
-        g_intCaller = 118
-        If (Not FrmRecurrencies.Visible) Then
+        CodePosition = 118
+        If (Not FrmRecurrences.Visible) Then
             ' The thread culture is saved before the recurrences window is shown and restored by
             ' name afterwards, so a culture change made while that form opens does not remain on
             ' this thread.
             Dim actCulture As Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
-            FrmRecurrencies.Show()
+            FrmRecurrences.Show()
             System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(actCulture.Name)
         Else
             ' If the window is already open, it is brought forward instead of being opened twice.
-            Active_Procesos.ActivarprocesoHandle(FrmRecurrencies.Handle)
+            Globals.BringToFront(FrmRecurrences.Handle)
         End If
         Me.btnClose.Select()
     End Sub
@@ -235,8 +235,8 @@ Public Class FrmCalendar
         ' Selection mode is One, so index 0 is the clicked day. Today and earlier days only show a
         ' notice, and only future days open a note.
         If MonthCalendar1.SelectedDates(0) <= Now.Date Then
-            FrmError.ErrLabel.Image = SystemIcons.Information.ToBitmap
-            FrmError.ErrCode.Text = MonthCalendar1.SelectedDates(0).ToString(clsAlarmStickies2.VariablesGlobales.FormatoDate, System.Globalization.CultureInfo.InvariantCulture) & lenguaje.papeldelfindelatipoyyamenimporta
+            FrmError.PictureBox1.Image = SystemIcons.Information.ToBitmap
+            FrmError.lblErrorText.Text = MonthCalendar1.SelectedDates(0).ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture) & ResStrings.papeldelfindelatipoyyamenimporta
             FrmError.ShowDialog()
             FrmError.Dispose()
         Else
@@ -246,8 +246,8 @@ Public Class FrmCalendar
 
     Private Sub MonthCalendar2_DayClick(sender As Object, e As Pabo.Calendar.DayClickEventArgs) Handles MonthCalendar2.DayClick
         If MonthCalendar2.SelectedDates(0) <= Now.Date Then
-            FrmError.ErrLabel.Image = SystemIcons.Information.ToBitmap
-            FrmError.ErrCode.Text = MonthCalendar2.SelectedDates(0).ToString(clsAlarmStickies2.VariablesGlobales.FormatoDate, System.Globalization.CultureInfo.InvariantCulture) & lenguaje.papeldelfindelatipoyyamenimporta
+            FrmError.PictureBox1.Image = SystemIcons.Information.ToBitmap
+            FrmError.lblErrorText.Text = MonthCalendar2.SelectedDates(0).ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture) & ResStrings.papeldelfindelatipoyyamenimporta
             FrmError.ShowDialog()
             FrmError.Dispose()
         Else
@@ -257,8 +257,8 @@ Public Class FrmCalendar
 
     Private Sub MonthCalendar3_DayClick(sender As Object, e As Pabo.Calendar.DayClickEventArgs) Handles MonthCalendar3.DayClick
         If MonthCalendar3.SelectedDates(0) <= Now.Date Then
-            FrmError.ErrLabel.Image = SystemIcons.Information.ToBitmap
-            FrmError.ErrCode.Text = MonthCalendar3.SelectedDates(0).ToString(clsAlarmStickies2.VariablesGlobales.FormatoDate, System.Globalization.CultureInfo.InvariantCulture) & lenguaje.papeldelfindelatipoyyamenimporta
+            FrmError.PictureBox1.Image = SystemIcons.Information.ToBitmap
+            FrmError.lblErrorText.Text = MonthCalendar3.SelectedDates(0).ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture) & ResStrings.papeldelfindelatipoyyamenimporta
             FrmError.ShowDialog()
             FrmError.Dispose()
         Else

@@ -9,8 +9,8 @@ Public Class FrmConferma
 
     End Sub
     Private Sub FrmConferma_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        p.ListBox1Width = 130
-        Me.Icon = StickyEnvironment.AppIcon()
+        CodePosition = 130
+        Me.Icon = My.Resources.Icona1
         PictureBox1.Image = SystemIcons.Information.ToBitmap
         ' Focus starts on cancel, so Enter answers Cancel, not Yes.
         btnCancella.Select()

@@ -23,16 +23,16 @@ Public Class FrmDelete
     Private Sub CheckBox1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
         Dim Selected As Boolean = CheckBox1.Checked
         If Selected = True Then
-            StickyOptions.GetSettings.ShowDelete = False
+            My.Settings.ShowDelete = False
         Else
-            StickyOptions.GetSettings.ShowDelete = True
+            My.Settings.ShowDelete = True
         End If
-        StickyOptions.GetSettings.Save()
+        My.Settings.Save()
     End Sub
     Private Sub FrmDelete_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        p.ListBox1Width = 890
+        CodePosition = 890
         ' Lang needs at least two characters and Label1.Text at least one, or Substring throws.
-        Select Case StickyOptions.GetSettings.Lang.Substring(0, 2) 'controlla la lingua selezionata
+        Select Case My.Settings.Lang.Substring(0, 2) 'controlla la lingua selezionata
             Case "it" 'se italiano
                 ' Italian text starts with "A", English with "D"; a mismatch means the texts came
                 ' from another culture.
@@ -48,7 +48,7 @@ Public Class FrmDelete
                     SetDefaultLanguageIT() 'carica la traduzione
                 End If
         End Select
-        Me.Icon = StickyEnvironment.AppIcon()
+        Me.Icon = My.Resources.Icona1
         PictureBox1.Image = SystemIcons.Information.ToBitmap
         ' Enter answers Yes.
         btnConferma.Select()

@@ -1,8 +1,8 @@
 Imports System.Drawing.Text
 
 ''' <summary>
-''' Borderless, always-on-top dialog that edits the font and alignment of one note's TxtMemo and
-''' previews each change live. The target note is matched by form Name against frmMemo0 to frmMemo8;
+''' Borderless, always-on-top dialog that edits the font and alignment of one note's txtTesto and
+''' previews each change live. The target note is matched by form Name against FrmPanel1 to FrmPanel9;
 ''' any other name leaves every note unchanged.
 ''' </summary>
 Public Class FrmFont
@@ -17,51 +17,51 @@ Public Class FrmFont
     ''' highlighted.
     ''' </summary>
     Private Sub FrmFont_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        bn = 140
+        CodePosition = 140
         Select Case oForm.Name
-            Case CStr(NameOf(frmMemo0))
-                With frmMemo0.TxtMemo
-                    .SelectionStart = frmMemo0.TxtMemo.Text.Length
+            Case CStr(NameOf(FrmPanel1))
+                With FrmPanel1.txtTesto
+                    .SelectionStart = FrmPanel1.txtTesto.Text.Length
                     .SelectionLength = 0
                 End With
-            Case CStr(NameOf(frmMemo1))
-                With frmMemo1.TxtMemo
-                    .SelectionStart = frmMemo1.TxtMemo.Text.Length
+            Case CStr(NameOf(FrmPanel2))
+                With FrmPanel2.txtTesto
+                    .SelectionStart = FrmPanel2.txtTesto.Text.Length
                     .SelectionLength = 0
                 End With
-            Case CStr(NameOf(frmMemo2))
-                With frmMemo2.TxtMemo
-                    .SelectionStart = frmMemo2.TxtMemo.Text.Length
+            Case CStr(NameOf(FrmPanel3))
+                With FrmPanel3.txtTesto
+                    .SelectionStart = FrmPanel3.txtTesto.Text.Length
                     .SelectionLength = 0
                 End With
-            Case CStr(NameOf(frmMemo3))
-                With frmMemo3.TxtMemo
-                    .SelectionStart = frmMemo3.TxtMemo.Text.Length
+            Case CStr(NameOf(FrmPanel4))
+                With FrmPanel4.txtTesto
+                    .SelectionStart = FrmPanel4.txtTesto.Text.Length
                     .SelectionLength = 0
                 End With
-            Case CStr(NameOf(frmMemo4))
-                With frmMemo4.TxtMemo
-                    .SelectionStart = frmMemo4.TxtMemo.Text.Length
+            Case CStr(NameOf(FrmPanel5))
+                With FrmPanel5.txtTesto
+                    .SelectionStart = FrmPanel5.txtTesto.Text.Length
                     .SelectionLength = 0
                 End With
-            Case CStr(NameOf(frmMemo5))
-                With frmMemo5.TxtMemo
-                    .SelectionStart = frmMemo5.TxtMemo.Text.Length
+            Case CStr(NameOf(FrmPanel6))
+                With FrmPanel6.txtTesto
+                    .SelectionStart = FrmPanel6.txtTesto.Text.Length
                     .SelectionLength = 0
                 End With
-            Case CStr(NameOf(frmMemo6))
-                With frmMemo6.TxtMemo
-                    .SelectionStart = frmMemo6.TxtMemo.Text.Length
+            Case CStr(NameOf(FrmPanel7))
+                With FrmPanel7.txtTesto
+                    .SelectionStart = FrmPanel7.txtTesto.Text.Length
                     .SelectionLength = 0
                 End With
-            Case CStr(NameOf(frmMemo7))
-                With frmMemo7.TxtMemo
-                    .SelectionStart = frmMemo7.TxtMemo.Text.Length
+            Case CStr(NameOf(FrmPanel8))
+                With FrmPanel8.txtTesto
+                    .SelectionStart = FrmPanel8.txtTesto.Text.Length
                     .SelectionLength = 0
                 End With
-            Case CStr(NameOf(frmMemo8))
-                With frmMemo8.TxtMemo
-                    .SelectionStart = frmMemo8.TxtMemo.Text.Length
+            Case CStr(NameOf(FrmPanel9))
+                With FrmPanel9.txtTesto
+                    .SelectionStart = FrmPanel9.txtTesto.Text.Length
                     .SelectionLength = 0
                 End With
         End Select
@@ -72,7 +72,7 @@ Public Class FrmFont
     ''' before Load, which reads oForm, txtBox and oFont.
     ''' </summary>
     Friend Overloads Sub Show(ByVal pForm As Form, ByVal pTxtBox As TextBox)
-        bn = 141
+        CodePosition = 141
         oForm = pForm
         txtBox = pTxtBox
         ' The working font starts as the note's own Font object. Each later change replaces oFont
@@ -83,7 +83,7 @@ Public Class FrmFont
 
     'charge les polices de caracteres dans la combobox'
     Private Sub FrmFont_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        bn = 142
+        CodePosition = 142
         Dim fontes As New InstalledFontCollection
         Try
             Dim fnt As FontFamily
@@ -91,12 +91,12 @@ Public Class FrmFont
                 ComboBox1.Items.Add(fnt.Name)
             Next fnt
         Catch ex As Exception
-            bn = 143
+            CodePosition = 143
         Finally
             fontes.Dispose()
         End Try
 
-        bn = 144
+        CodePosition = 144
         ' On a DropDownList combo, a name missing from the list leaves no selection. A match
         ' raises SelectedIndexChanged, so the note is re-fonted during Load.
         ComboBox1.SelectedItem = oFont.Name
@@ -123,7 +123,7 @@ Public Class FrmFont
         ' Opens 10 px to the right of the note: a note at Left 100 with Width 300 gives Left 410.
         Me.Left = oForm.Left + oForm.Width + 10
         '   la nouvelle fenetre sort des limites de l ecran, a gauche
-        If Me.Right > bi Then Me.left = oForm.Left - Me.Width - 10
+        If Me.Right > Screen1Primary Then Me.left = oForm.Left - Me.Width - 10
         ' A note with fewer than 3 characters gets "..." so the preview has visible text.
         mettreTexteDansTxtBox()
         ' Starts with focus on the close button rather than on either font list.
@@ -152,12 +152,12 @@ Public Class FrmFont
             oFont = New Font(nomPolice, oFont.Size, oFont.Style)
             mettreTexteDansTxtBox(oFont, oAligned)
         Catch ex As Exception
-            bn = 145
+            CodePosition = 145
         End Try
     End Sub
     'charge les caractéristiques de police voulues dans la zone de texte'
     Private Sub ComboBox2_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
-        bn = 146
+        CodePosition = 146
         ' CSng parses with the current culture; the size items are whole numbers.
         Dim nombre As Single = CSng(ComboBox2.SelectedItem.ToString)
         oFont = New Font(oFont.FontFamily, nombre, oFont.Style)
@@ -165,7 +165,7 @@ Public Class FrmFont
     End Sub
     'charge les caractéristiques de police Bold
     Private Sub lblBold_Click(sender As System.Object, e As System.EventArgs) Handles lblBold.Click
-        bn = 147
+        CodePosition = 147
         Dim leStyle = Label1.Visible
         ' The indicator label's visibility is the only stored toggle state. leFontStyle reads it
         ' back.
@@ -178,7 +178,7 @@ Public Class FrmFont
     ''' Example: Label1 and Label3 visible give 5, which is Bold | Underline.
     ''' </summary>
     Private Function leFontStyle() As FontStyle
-        bn = 148
+        CodePosition = 148
         Dim b As Integer = 0
         If Label1.Visible Then b = b + 1
         If Label2.Visible Then b = b + 2
@@ -188,7 +188,7 @@ Public Class FrmFont
 
     'charge les caractéristiques de police Italique
     Private Sub lblItalic_Click(sender As System.Object, e As System.EventArgs) Handles lblItalic.Click
-        bn = 149
+        CodePosition = 149
         Dim leStyle = Label2.Visible
         If leStyle Then Label2.Visible = False Else If Not leStyle Then Label2.Visible = True
 
@@ -197,7 +197,7 @@ Public Class FrmFont
     End Sub
     'charge les caractéristiques de police Underline
     Private Sub lblUnderline_Click(sender As System.Object, e As System.EventArgs) Handles lblUnderline.Click
-        bn = 150
+        CodePosition = 150
         Dim leStyle = Label3.Visible
         If leStyle Then Label3.Visible = False Else If Not leStyle Then Label3.Visible = True
 
@@ -207,7 +207,7 @@ Public Class FrmFont
 
     'charge les caractéristiques de police Gauche
     Private Sub lblLeft_Click(sender As System.Object, e As System.EventArgs) Handles lblLeft.Click
-        bn = 151
+        CodePosition = 151
         ' Label4, Label5 and Label6 mark left, center and right; exactly one is visible after any
         ' alignment click.
         Label4.Visible = True
@@ -221,7 +221,7 @@ Public Class FrmFont
     End Sub
     'charge les caractéristiques de police centré'
     Private Sub lblCenter_Click(sender As System.Object, e As System.EventArgs) Handles lblCenter.Click
-        bn = 152
+        CodePosition = 152
         Label4.Visible = False
         Label5.Visible = True
         Label6.Visible = False
@@ -230,7 +230,7 @@ Public Class FrmFont
         mettreTexteDansTxtBox(oFont, oAligned)
     End Sub
     Private Sub lblRight_Click(sender As System.Object, e As System.EventArgs) Handles lblRight.Click
-        bn = 153
+        CodePosition = 153
         Label4.Visible = False
         Label5.Visible = False
         Label6.Visible = True
@@ -242,66 +242,66 @@ Public Class FrmFont
     ''' Only guarantees that the note has text to preview; it applies no font.
     ''' </summary>
     Private Sub mettreTexteDansTxtBox()
-        bn = 154
+        CodePosition = 154
         Select Case oForm.Name
-            Case CStr(NameOf(frmMemo0))
-                With frmMemo0.TxtMemo
+            Case CStr(NameOf(FrmPanel1))
+                With FrmPanel1.txtTesto
                     If .TextLength < 3 Then
                         .Text = "..."
                         .Refresh()
                     End If
                 End With
-            Case CStr(NameOf(frmMemo1))
-                With frmMemo1.TxtMemo
+            Case CStr(NameOf(FrmPanel2))
+                With FrmPanel2.txtTesto
                     If .TextLength < 3 Then
                         .Text = "..."
                         .Refresh()
                     End If
                 End With
-            Case CStr(NameOf(frmMemo2))
-                With frmMemo2.TxtMemo
+            Case CStr(NameOf(FrmPanel3))
+                With FrmPanel3.txtTesto
                     If .TextLength < 3 Then
                         .Text = "..."
                         .Refresh()
                     End If
                 End With
-            Case CStr(NameOf(frmMemo3))
-                With frmMemo3.TxtMemo
+            Case CStr(NameOf(FrmPanel4))
+                With FrmPanel4.txtTesto
                     If .TextLength < 3 Then
                         .Text = "..."
                         .Refresh()
                     End If
                 End With
-            Case CStr(NameOf(frmMemo4))
-                With frmMemo4.TxtMemo
+            Case CStr(NameOf(FrmPanel5))
+                With FrmPanel5.txtTesto
                     If .TextLength < 3 Then
                         .Text = "..."
                         .Refresh()
                     End If
                 End With
-            Case CStr(NameOf(frmMemo5))
-                With frmMemo5.TxtMemo
+            Case CStr(NameOf(FrmPanel6))
+                With FrmPanel6.txtTesto
                     If .TextLength < 3 Then
                         .Text = "..."
                         .Refresh()
                     End If
                 End With
-            Case CStr(NameOf(frmMemo6))
-                With frmMemo6.TxtMemo
+            Case CStr(NameOf(FrmPanel7))
+                With FrmPanel7.txtTesto
                     If .TextLength < 3 Then
                         .Text = "..."
                         .Refresh()
                     End If
                 End With
-            Case CStr(NameOf(frmMemo7))
-                With frmMemo7.TxtMemo
+            Case CStr(NameOf(FrmPanel8))
+                With FrmPanel8.txtTesto
                     If .TextLength < 3 Then
                         .Text = "..."
                         .Refresh()
                     End If
                 End With
-            Case CStr(NameOf(frmMemo8))
-                With frmMemo8.TxtMemo
+            Case CStr(NameOf(FrmPanel9))
+                With FrmPanel9.txtTesto
                     If .TextLength < 3 Then
                         .Text = "..."
                         .Refresh()
@@ -314,62 +314,62 @@ Public Class FrmFont
     ''' The parameters shadow the fields of the same names. The caller's values are applied.
     ''' </summary>
     Private Sub mettreTexteDansTxtBox(ByVal oFont As Font, ByVal oAligned As HorizontalAlignment)
-        bn = 155
+        CodePosition = 155
         'défini selon le form ouvert'
         Select Case oForm.Name
-            Case CStr(NameOf(frmMemo0))
-                With frmMemo0.TxtMemo
+            Case CStr(NameOf(FrmPanel1))
+                With FrmPanel1.txtTesto
                     .Font = oFont
                     .TextAlign = oAligned
-                    .SelectionStart = frmMemo0.Text.Length
+                    .SelectionStart = FrmPanel1.Text.Length
                 End With
-            Case CStr(NameOf(frmMemo1))
-                With frmMemo1.TxtMemo
+            Case CStr(NameOf(FrmPanel2))
+                With FrmPanel2.txtTesto
                     .Font = oFont
                     .TextAlign = oAligned
-                    .SelectionStart = frmMemo1.Text.Length
+                    .SelectionStart = FrmPanel2.Text.Length
                 End With
-            Case CStr(NameOf(frmMemo2))
-                With frmMemo2.TxtMemo
+            Case CStr(NameOf(FrmPanel3))
+                With FrmPanel3.txtTesto
                     .Font = oFont
                     .TextAlign = oAligned
-                    .SelectionStart = frmMemo2.Text.Length
+                    .SelectionStart = FrmPanel3.Text.Length
                 End With
-            Case CStr(NameOf(frmMemo3))
-                With frmMemo3.TxtMemo
+            Case CStr(NameOf(FrmPanel4))
+                With FrmPanel4.txtTesto
                     .Font = oFont
                     .TextAlign = oAligned
-                    .SelectionStart = frmMemo3.Text.Length
+                    .SelectionStart = FrmPanel4.Text.Length
                 End With
-            Case CStr(NameOf(frmMemo4))
-                With frmMemo4.TxtMemo
+            Case CStr(NameOf(FrmPanel5))
+                With FrmPanel5.txtTesto
                     .Font = oFont
                     .TextAlign = oAligned
-                    .SelectionStart = frmMemo4.Text.Length
+                    .SelectionStart = FrmPanel5.Text.Length
                 End With
-            Case CStr(NameOf(frmMemo5))
-                With frmMemo5.TxtMemo
+            Case CStr(NameOf(FrmPanel6))
+                With FrmPanel6.txtTesto
                     .Font = oFont
                     .TextAlign = oAligned
-                    .SelectionStart = frmMemo5.Text.Length
+                    .SelectionStart = FrmPanel6.Text.Length
                 End With
-            Case CStr(NameOf(frmMemo6))
-                With frmMemo6.TxtMemo
+            Case CStr(NameOf(FrmPanel7))
+                With FrmPanel7.txtTesto
                     .Font = oFont
                     .TextAlign = oAligned
-                    .SelectionStart = frmMemo6.Text.Length
+                    .SelectionStart = FrmPanel7.Text.Length
                 End With
-            Case CStr(NameOf(frmMemo7))
-                With frmMemo7.TxtMemo
+            Case CStr(NameOf(FrmPanel8))
+                With FrmPanel8.txtTesto
                     .Font = oFont
                     .TextAlign = oAligned
-                    .SelectionStart = frmMemo7.Text.Length
+                    .SelectionStart = FrmPanel8.Text.Length
                 End With
-            Case CStr(NameOf(frmMemo8))
-                With frmMemo8.TxtMemo
+            Case CStr(NameOf(FrmPanel9))
+                With FrmPanel9.txtTesto
                     .Font = oFont
                     .TextAlign = oAligned
-                    .SelectionStart = frmMemo8.Text.Length
+                    .SelectionStart = FrmPanel9.Text.Length
                 End With
         End Select
     End Sub
@@ -378,7 +378,7 @@ Public Class FrmFont
     ''' Restores centered alignment and a 16 pt Regular font in strMemosFontName.
     ''' </summary>
     Private Sub btnDefault_Click(sender As System.Object, e As System.EventArgs) Handles btnDefault.Click
-        bn = 156
+        CodePosition = 156
         Label4.Visible = False
         Label5.Visible = True
         Label6.Visible = False

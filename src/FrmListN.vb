@@ -6,14 +6,14 @@ Public Class FrmListN
     Private WithEvents docToPrint As New System.Drawing.Printing.PrintDocument
 
     Private Sub FrmListN_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
-        Errore = 180
+        CodePosition = 180
         CaricaGriglia()
-        Me.Icon = Funz.IconaNormale
+        Me.Icon = My.Resources.Icona1
     End Sub
 
     Private Sub FrmListN_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
-        Errore = 181
-        PortaInPrimoPiano(Me.Handle)
+        CodePosition = 181
+        Globals.BringToFront(Me.Handle)
         btnClose.Select()
     End Sub
 
@@ -22,8 +22,8 @@ Public Class FrmListN
     End Sub
 
     Friend Sub CaricaGriglia()
-        Errore = 182
-        Dim StringaConn As String = NomeDB & ft(-1149340251)
+        CodePosition = 182
+        Dim StringaConn As String = LogPath & ft(-1149340251)
         Dim TestoSql As String = ft(-1149337620)
         Dim ConDB As OleDbConnection = Nothing
         Dim AdapDB As OleDbDataAdapter = Nothing
@@ -53,11 +53,11 @@ Public Class FrmListN
             DataGrid1.RowCount = 0
             For Each drMemory In MemoryTable.Rows
 
-                Srt = CDate(drMemory.ItemArray(0)).ToString(Configurazione.FormatoDate, Globalization.CultureInfo.InvariantCulture) & ft(-1149340266) & CDate(drMemory.ItemArray(0)).ToString(ft(-1149340258), Globalization.CultureInfo.CurrentCulture)
-                Car1 = CDate(drMemory.ItemArray(0)).ToString(Configurazione.FormatoDate, Globalization.CultureInfo.InvariantCulture) & ft(-1149340266) & CDate(drMemory.ItemArray(0)).ToString(ft(-1149338531), Globalization.CultureInfo.InvariantCulture)
+                Srt = CDate(drMemory.ItemArray(0)).ToString(My.Settings.FormatoDate, Globalization.CultureInfo.InvariantCulture) & ft(-1149340266) & CDate(drMemory.ItemArray(0)).ToString(ft(-1149340258), Globalization.CultureInfo.CurrentCulture)
+                Car1 = CDate(drMemory.ItemArray(0)).ToString(My.Settings.FormatoDate, Globalization.CultureInfo.InvariantCulture) & ft(-1149340266) & CDate(drMemory.ItemArray(0)).ToString(ft(-1149338531), Globalization.CultureInfo.InvariantCulture)
                 ' A note that starts after its end time is not listed.
                 If CDate(drMemory.ItemArray(0)) > CDate(drMemory.ItemArray(1)) Then Continue For
-                Car2 = CDate(drMemory.ItemArray(1)).ToString(Configurazione.FormatoDate, Globalization.CultureInfo.InvariantCulture) & ft(-1149340266) & CDate(drMemory.ItemArray(1)).ToString(ft(-1149338531), Globalization.CultureInfo.InvariantCulture)
+                Car2 = CDate(drMemory.ItemArray(1)).ToString(My.Settings.FormatoDate, Globalization.CultureInfo.InvariantCulture) & ft(-1149340266) & CDate(drMemory.ItemArray(1)).ToString(ft(-1149338531), Globalization.CultureInfo.InvariantCulture)
                 With CDate(drMemory.ItemArray(1))
                     ' The ascending sort on column 4 compares this text, so the order is
                     ' chronological only when each part has a fixed width.
@@ -65,11 +65,11 @@ Public Class FrmListN
                 End With
                 ' Only rows whose item 8 equals 2 are listed. Closing a note sets that item to 1,
                 ' so the note drops off on the next reload.
-                If CInt(drMemory.ItemArray(8)) = 2 Then DataGrid1.Rows.Add({Car1, Car2, drMemory.ItemArray(7).ToString.Replace(ft(-1149339054), ft(-1149340266)).Trim, NomeUtenteCorrente, Car3, Srt})
+                If CInt(drMemory.ItemArray(8)) = 2 Then DataGrid1.Rows.Add({Car1, Car2, drMemory.ItemArray(7).ToString.Replace(ft(-1149339054), ft(-1149340266)).Trim, ResStrings.NomeUtenteCorrente, Car3, Srt})
             Next
             DataGrid1.Sort(DataGrid1.Columns(4), ListSortDirection.Ascending)
         Catch exError As Exception
-            Errore = 183
+            CodePosition = 183
         Finally
             ConDB.Close()
             If Not (AdapDB Is Nothing) Then AdapDB.Dispose()
@@ -80,7 +80,7 @@ Public Class FrmListN
     End Sub
 
     Private Sub DataGrid1_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGrid1.CellClick
-        Errore = 184
+        CodePosition = 184
         ' Clicks on the column header arrive with RowIndex -1.
         If e.RowIndex < 0 Then Exit Sub
         ' Column 3 is the close button column. A click on any other cell replaces the clipboard
@@ -94,8 +94,8 @@ Public Class FrmListN
 
     Private Shared Sub ChiudiBustaInFuturo(datacompleta As Date)
         Dim trovato As Boolean
-        Errore = 185
-        Dim StringaConn As String = NomeDB & ft(-1149340251)
+        CodePosition = 185
+        Dim StringaConn As String = LogPath & ft(-1149340251)
         Dim TestoSql As String = ft(-1149337620)
         Dim ConDB As OleDbConnection = Nothing
         Dim AdapDB As OleDbDataAdapter = Nothing
@@ -134,41 +134,41 @@ Public Class FrmListN
             drMemory.EndEdit()
 
             AdapDB.Update(DSetDb, TestoSql)
-            editMod = 3
+            LaunchFromWhere = 3
 
             ' The note goes to the first hidden alarm window. If all nine are visible, the note is
             ' still marked closed but is not shown.
-            If Not AllarmeN.Visible Then
-                AllarmeN.CaricaNota(drMemory)
-                AllarmeN.Show()
-            ElseIf Not AllarmeN2.Visible Then
-                AllarmeN2.CaricaNota(drMemory)
-                AllarmeN2.Show()
-            ElseIf Not AllarmeN3.Visible Then
-                AllarmeN3.CaricaNota(drMemory)
-                AllarmeN3.Show()
-            ElseIf Not AllarmeN4.Visible Then
-                AllarmeN4.CaricaNota(drMemory)
-                AllarmeN4.Show()
-            ElseIf Not AllarmeN5.Visible Then
-                AllarmeN5.CaricaNota(drMemory)
-                AllarmeN5.Show()
-            ElseIf Not AllarmeN6.Visible Then
-                AllarmeN6.CaricaNota(drMemory)
-                AllarmeN6.Show()
-            ElseIf Not AllarmeN7.Visible Then
-                AllarmeN7.CaricaNota(drMemory)
-                AllarmeN7.Show()
+            If Not FrmPanel1.Visible Then
+                FrmPanel1.SetDR(drMemory)
+                FrmPanel1.Show()
+            ElseIf Not FrmPanel2.Visible Then
+                FrmPanel2.SetDR(drMemory)
+                FrmPanel2.Show()
+            ElseIf Not FrmPanel3.Visible Then
+                FrmPanel3.SetDR(drMemory)
+                FrmPanel3.Show()
+            ElseIf Not FrmPanel4.Visible Then
+                FrmPanel4.SetDR(drMemory)
+                FrmPanel4.Show()
+            ElseIf Not FrmPanel5.Visible Then
+                FrmPanel5.SetDR(drMemory)
+                FrmPanel5.Show()
+            ElseIf Not FrmPanel6.Visible Then
+                FrmPanel6.SetDR(drMemory)
+                FrmPanel6.Show()
+            ElseIf Not FrmPanel7.Visible Then
+                FrmPanel7.SetDR(drMemory)
+                FrmPanel7.Show()
 
-            ElseIf Not AllarmeN8.Visible Then
-                AllarmeN8.CaricaNota(drMemory)
-                AllarmeN8.Show()
-            ElseIf Not AllarmeN9.Visible Then
-                AllarmeN9.CaricaNota(drMemory)
-                AllarmeN9.Show()
+            ElseIf Not FrmPanel8.Visible Then
+                FrmPanel8.SetDR(drMemory)
+                FrmPanel8.Show()
+            ElseIf Not FrmPanel9.Visible Then
+                FrmPanel9.SetDR(drMemory)
+                FrmPanel9.Show()
             End If
         Catch exError As Exception
-            Errore = 186
+            CodePosition = 186
         Finally
             ConDB.Close()
             If Not (AdapDB Is Nothing) Then AdapDB.Dispose()
@@ -179,14 +179,14 @@ Public Class FrmListN
     End Sub
 
     Private Sub btnPrint_Click(sender As System.Object, e As System.EventArgs) Handles btnPrint.Click
-        Errore = 187
+        CodePosition = 187
         PrintDialog1.Document = docToPrint
         ' Print raises PrintPage once per page for as long as HasMorePages is True.
         If PrintDialog1.ShowDialog = DialogResult.OK Then docToPrint.Print()
     End Sub
 
     Private Sub docToPrint_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles docToPrint.PrintPage
-        Errore = 188
+        CodePosition = 188
 
         Dim fontRow As Font = Nothing
         Dim fontHead As Font = Nothing
@@ -266,7 +266,7 @@ Public Class FrmListN
                 RecordAttuale = 0
             End If
         Catch exError As Exception
-            Errore = 189
+            CodePosition = 189
         Finally
             fontHead.Dispose()
             fontRow.Dispose()

@@ -21,8 +21,8 @@ Imports System.Data.OleDb
 
 ''' <summary>
 ''' Lists the saved notes, copies a clicked cell to the clipboard, deletes one note or all notes
-''' before a date, and prints the grid. All data access opens the database file named by
-''' CreaFileBase.CreaListaBase.NomeTabella in the executable's folder.
+''' before a date, and prints the grid. All data access opens the expired-notes database,
+''' LogPath & DbnameLogs.
 ''' </summary>
 Public Class FrmListO
 
@@ -39,21 +39,21 @@ Public Class FrmListO
 
 
     Private Sub FrmListO_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        _DebugLine = 190
+        CodePosition = 190
         Call PopolaGrid()
-        Me.Icon = Funzioni.Codiceicona
+        Me.Icon = My.Resources.Icona1
 
         'FORMATO DATAIME 2017-02-23-----------------------------------------------------
-        DateTimePicker1.CustomFormat = CreaFileBase.CreaListaBase.FormatoDate
+        DateTimePicker1.CustomFormat = gbl_DateFormat
 
 
     End Sub
 
 
     Private Sub FrmListO_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
-        _DebugLine = 191
+        CodePosition = 191
 
-        SetFormXY(Me.Handle)
+        Globals.BringToFront(Me.Handle)
         btnClose.Select()
     End Sub
 
@@ -68,10 +68,9 @@ Public Class FrmListO
     ''' </summary>
     Private Sub PopolaGrid()
 
-        _DebugLine = 192
+        CodePosition = 192
         'Note: Non formattato
-        Dim connessione As String = Path.GetDirectoryName(Application.ExecutablePath) & "\" & _
-                                    CreaFileBase.CreaListaBase.NomeTabella
+        Dim connessione As String = LogPath & DbnameLogs
 
         Dim TY As String = "Post"
         Dim pathdata As OleDbConnection = Nothing
@@ -126,12 +125,12 @@ Public Class FrmListO
                 ' Hidden key for column 4, built from the start time plus ":" and its
                 ' milliseconds. For example, with FormatoDate = "MM/dd/yyyy HH:mm", a start at
                 ' 10:15:42.123 gives "02/23/2017 10:15:123".
-                chiaveData = CDate(dr.ItemArray(0)).ToString(CreaFileBase.CreaListaBase.FormatoDate, _
+                chiaveData = CDate(dr.ItemArray(0)).ToString(gbl_DateFormat, _
                                                         System.Globalization.CultureInfo.InvariantCulture) _
                         & ":" _
                         & CDate(dr.ItemArray(0)).ToString("fff", System.Globalization.CultureInfo.CurrentCulture)
 
-                inizio = CDate(dr.ItemArray(0)).ToString(CreaFileBase.CreaListaBase.FormatoDate, _
+                inizio = CDate(dr.ItemArray(0)).ToString(gbl_DateFormat, _
                                                 System.Globalization.CultureInfo.InvariantCulture) _
                 & ":" & CDate(dr.ItemArray(0)).ToString("ss", System.Globalization.CultureInfo.InvariantCulture)
                 '-----------------------------------------------------------------------------
@@ -139,7 +138,7 @@ Public Class FrmListO
                     ' A start later than the end shows this fixed text instead of an end time.
                     fine = "4000-01-01:00:00"
                 Else
-                    fine = CDate(dr.ItemArray(1)).ToString(CreaFileBase.CreaListaBase.FormatoDate, _
+                    fine = CDate(dr.ItemArray(1)).ToString(gbl_DateFormat, _
                                                 System.Globalization.CultureInfo.InvariantCulture) _
                                           & ":" & CDate(dr.ItemArray(1)).ToString("ss", System.Globalization.CultureInfo.InvariantCulture)
 
@@ -147,11 +146,11 @@ Public Class FrmListO
 
                 ' Relies on field order: 0 is start, 1 is end and 7 is the note text. Carriage
                 ' returns become ":" so the text stays on one line.
-                DataGrid1.Rows.Add(inizio, fine, dr.ItemArray(7).ToString.Replace(vbCr, ":").Trim, Funzioni.Statotesto, chiaveData)
+                DataGrid1.Rows.Add(inizio, fine, dr.ItemArray(7).ToString.Replace(vbCr, ":").Trim, ResStrings.Statotesto, chiaveData)
             Next
 
         Catch ex As Exception
-            _DebugLine = 193
+            CodePosition = 193
 
 
         Finally
@@ -173,7 +172,7 @@ Public Class FrmListO
     End Sub
 
     Private Sub DataGrid1_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGrid1.CellClick
-        _DebugLine = 194
+        CodePosition = 194
 
         ' Column 3 is the Cancel button column, given the AddRange order in the designer: CT, C2,
         ' C3, Cancel, DataCompleta. Reordering the columns breaks this index and the key read from
@@ -192,14 +191,14 @@ Public Class FrmListO
 
     Private Sub btnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearch.Click
         If txtSearch.Text = String.Empty Then
-            FrasiNoSearch.btnOk.Image = SystemIcons.Exclamation.ToBitmap
-            FrasiNoSearch.Label1.Text = strmessageempty
-            FrasiNoSearch.ShowDialog()
-            FrasiNoSearch.Dispose()
+            FrmError.PictureBox1.Image = SystemIcons.Exclamation.ToBitmap
+            FrmError.lblErrorText.Text = ResStrings.strmessageempty
+            FrmError.ShowDialog()
+            FrmError.Dispose()
         ElseIf txtSearch.Text.Contains("'") Then
-            FrasiNoSearch.btnOk.Image = SystemIcons.Error.ToBitmap
-            FrasiNoSearch.Label1.Text = strmessagesearch
-            FrasiNoSearch.ShowDialog()
+            FrmError.PictureBox1.Image = SystemIcons.Error.ToBitmap
+            FrmError.lblErrorText.Text = ResStrings.strmessagesearch
+            FrmError.ShowDialog()
             txtSearch.Select()
             txtSearch.SelectAll()
         Else
@@ -220,7 +219,7 @@ Public Class FrmListO
 
 
     Private Sub btnPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrint.Click
-        _DebugLine = 195
+        CodePosition = 195
         PrintDialog1.Document = docToPrint
         Dim result As Integer = PrintDialog1.ShowDialog()
         If result = DialogResult.OK Then
@@ -237,7 +236,7 @@ Public Class FrmListO
                        ByVal sender As Object,
                        ByVal e As System.Drawing.Printing.PrintPageEventArgs) _
                        Handles docToPrint.PrintPage
-        _DebugLine = 196
+        CodePosition = 196
 
         Dim fn As Font = Nothing
         Dim fnbold As Font = Nothing
@@ -345,7 +344,7 @@ Public Class FrmListO
             End If
 
         Catch ex As Exception
-            _DebugLine = 197
+            CodePosition = 197
 
         Finally
             fnbold.Dispose()
@@ -362,9 +361,9 @@ Public Class FrmListO
     ''' in the same second match the first in table order.
     ''' </summary>
     Private Shared Sub DeleteListRow(ByVal idrecord As Date)
-        _DebugLine = 198
+        CodePosition = 198
         Dim dataRiga As String
-        Dim connessione As String = Path.GetDirectoryName(Application.ExecutablePath) & "\" & CreaFileBase.CreaListaBase.NomeTabella
+        Dim connessione As String = LogPath & DbnameLogs
 
         Dim TY As String = "Post"
         Dim pathdata As OleDbConnection = Nothing
@@ -409,7 +408,7 @@ Public Class FrmListO
             Next
 
         Catch ex As Exception
-            _DebugLine = 199
+            CodePosition = 199
         Finally
             pathdata.Close()
             If Not (comand Is Nothing) Then
@@ -431,12 +430,12 @@ Public Class FrmListO
 
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        _DebugLine = 200
+        CodePosition = 200
         ' The designer limits the picker to dates from 2013-01-01 to 2020-12-31.
         Dim dataSelezionata As Date = DateTimePicker1.Value
-        Dim Mes As DialogResult = MessageBox.Show(dataSelezionata.ToString(CreaFileBase.CreaListaBase.FormatoDate, _
+        Dim Mes As DialogResult = MessageBox.Show(dataSelezionata.ToString(gbl_DateFormat, _
                                                              System.Globalization.CultureInfo.InvariantCulture) _
-                                                  & vbCr & (GetMessageDelete()), _
+                                                  & vbCr & (ResStrings.GetMessageDelete), _
                                                   "Domanda", MessageBoxButtons.YesNo, _
                                                   MessageBoxIcon.Exclamation)
         ' Answering No deletes nothing.
@@ -451,9 +450,8 @@ Public Class FrmListO
     ''' if any note was removed.
     ''' </summary>
     Private Sub DeleteOldListRow(ByVal dataRec As Date)
-        _DebugLine = 201
-        Dim connessione As String = Path.GetDirectoryName(Application.ExecutablePath) & "\" & _
-                                             CreaFileBase.CreaListaBase.NomeTabella
+        CodePosition = 201
+        Dim connessione As String = LogPath & DbnameLogs
 
         Dim TY As String = "Post"
         Dim pathdata As OleDbConnection = Nothing
@@ -505,7 +503,7 @@ Public Class FrmListO
             comand.Update(pathds, TY)
 
         Catch ex As Exception
-            _DebugLine = 202
+            CodePosition = 202
 
         Finally
             pathdata.Close()

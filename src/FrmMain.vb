@@ -213,6 +213,13 @@ Public Class FrmMain
 
     End Sub
 
+    ''' <summary>
+    ''' Stops the looping alarm sound, if it plays; every note calls it when it closes.
+    ''' </summary>
+    Friend Sub NoAlarmOn_Click()
+        If suonando Then frmSuonoContinuo.Close()
+    End Sub
+
     Private Sub EsciToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EsciToolStripMenuItem.Click
 
         'Close form and programm
@@ -250,7 +257,7 @@ Public Class FrmMain
 
 
     ''' <summary>
-    ''' Opens Row in the first hidden form of the nine, FrmPostIt to FrmPostIt8, or opens a blank
+    ''' Opens Row in the first hidden form of the nine, FrmPanel1 to FrmPanel9, or opens a blank
     ''' note when Row is Nothing. With all nine visible it shows Alert13 and returns without
     ''' updating LastAlertOpened. Sound or speech follows only when LaunchFromWhere is neither 1 nor
     ''' 3, and of the values set in this file that is only 2, from Timer_Alert.
@@ -271,67 +278,67 @@ Public Class FrmMain
 
 
         'Open postItl
-        If FrmPostIt.Visible = False Then
+        If FrmPanel1.Visible = False Then
 
             ' OpenRecord runs before Show, so the note already holds the row when it appears.
-            If Not Row Is Nothing Then FrmPostIt.OpenRecord(Row)
+            If Not Row Is Nothing Then FrmPanel1.SetDR(Row)
 
-            FrmPostIt.Show()
+            FrmPanel1.Show()
 
-        ElseIf FrmPostIt1.Visible = False Then
+        ElseIf FrmPanel2.Visible = False Then
 
-            If Not Row Is Nothing Then FrmPostIt1.OpenRecord(Row)
+            If Not Row Is Nothing Then FrmPanel2.SetDR(Row)
 
-            FrmPostIt1.Show()
-
-
-        ElseIf FrmPostIt2.Visible = False Then
-
-            If Not Row Is Nothing Then FrmPostIt2.OpenRecord(Row)
-
-            FrmPostIt2.Show()
+            FrmPanel2.Show()
 
 
-        ElseIf FrmPostIt3.Visible = False Then
+        ElseIf FrmPanel3.Visible = False Then
 
-            If Not Row Is Nothing Then FrmPostIt3.OpenRecord(Row)
+            If Not Row Is Nothing Then FrmPanel3.SetDR(Row)
 
-            FrmPostIt3.Show()
-
-
-        ElseIf FrmPostIt4.Visible = False Then
-
-            If Not Row Is Nothing Then FrmPostIt4.OpenRecord(Row)
-
-            FrmPostIt4.Show()
+            FrmPanel3.Show()
 
 
-        ElseIf FrmPostIt5.Visible = False Then
+        ElseIf FrmPanel4.Visible = False Then
 
-            If Not Row Is Nothing Then FrmPostIt5.OpenRecord(Row)
+            If Not Row Is Nothing Then FrmPanel4.SetDR(Row)
 
-            FrmPostIt5.Show()
-
-
-        ElseIf FrmPostIt6.Visible = False Then
-
-            If Not Row Is Nothing Then FrmPostIt6.OpenRecord(Row)
-
-            FrmPostIt6.Show()
+            FrmPanel4.Show()
 
 
-        ElseIf FrmPostIt7.Visible = False Then
+        ElseIf FrmPanel5.Visible = False Then
 
-            If Not Row Is Nothing Then FrmPostIt7.OpenRecord(Row)
+            If Not Row Is Nothing Then FrmPanel5.SetDR(Row)
 
-            FrmPostIt7.Show()
+            FrmPanel5.Show()
 
 
-        ElseIf FrmPostIt8.Visible = False Then
+        ElseIf FrmPanel6.Visible = False Then
 
-            If Not Row Is Nothing Then FrmPostIt8.OpenRecord(Row)
+            If Not Row Is Nothing Then FrmPanel6.SetDR(Row)
 
-            FrmPostIt8.Show()
+            FrmPanel6.Show()
+
+
+        ElseIf FrmPanel7.Visible = False Then
+
+            If Not Row Is Nothing Then FrmPanel7.SetDR(Row)
+
+            FrmPanel7.Show()
+
+
+        ElseIf FrmPanel8.Visible = False Then
+
+            If Not Row Is Nothing Then FrmPanel8.SetDR(Row)
+
+            FrmPanel8.Show()
+
+
+        ElseIf FrmPanel9.Visible = False Then
+
+            If Not Row Is Nothing Then FrmPanel9.SetDR(Row)
+
+            FrmPanel9.Show()
 
 
         Else
@@ -392,7 +399,7 @@ Public Class FrmMain
 
                 Else    'Play voice from syntetc speech
 
-                    FrmSpeechLab.Show()
+                    frmSuonoContinuo.Show()
 
                 End If
 
@@ -533,10 +540,10 @@ Public Class FrmMain
 
                     e.Handled = True
 
-                    If FrmOn.Visible = False Then
-                        FrmOn.Show()
+                    If FrmListN.Visible = False Then
+                        FrmListN.Show()
                     Else
-                        Globals.BringToFront(FrmOn.Handle)
+                        Globals.BringToFront(FrmListN.Handle)
                     End If
 
                     Exit Sub
@@ -545,10 +552,10 @@ Public Class FrmMain
 
                     e.Handled = True
 
-                    If FrmOff.Visible = False Then
-                        FrmOff.Show()
+                    If FrmListO.Visible = False Then
+                        FrmListO.Show()
                     Else
-                        Globals.BringToFront(FrmOff.Handle)
+                        Globals.BringToFront(FrmListO.Handle)
                     End If
 
                     Exit Sub
@@ -648,64 +655,64 @@ Public Class FrmMain
                 'Salva per poi ripristinarlo
                 Dim CI As CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
 
-                FrmAlarm.SetAlertCustom(FormReturn)
-                FrmAlarm.Show()
+                FrmAlert.DefineParent(FormReturn)
+                FrmAlert.Show()
 
                 'Rirpristino perchè salva la lingua italiana. Strano processo
                 System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(CI.Name)
 
 
-            ' The match is on the form Name, so note forms must be named exactly FrmPostIt to
-            ' FrmPostIt8. A note from any other form name is left open.
+            ' The match is on the form Name, so note forms must be named exactly FrmPanel1 to
+            ' FrmPanel9. A note from any other form name is left open.
             Case My.Settings.KeyClose
 
                 CodePosition = 52
 
                 'Manca font..
                 Select Case FormStringNname
-                    Case "FrmPostIt"
+                    Case "FrmPanel1"
 
-                        FrmPostIt.Visible = False
-                        FrmPostIt.Close()
-                    Case "FrmPostIt1"
+                        FrmPanel1.Visible = False
+                        FrmPanel1.Close()
+                    Case "FrmPanel2"
 
-                        FrmPostIt1.Visible = False
-                        FrmPostIt1.Close()
+                        FrmPanel2.Visible = False
+                        FrmPanel2.Close()
 
-                    Case "FrmPostIt2"
+                    Case "FrmPanel3"
 
-                        FrmPostIt2.Visible = False
-                        FrmPostIt2.Close()
+                        FrmPanel3.Visible = False
+                        FrmPanel3.Close()
 
-                    Case "FrmPostIt3"
+                    Case "FrmPanel4"
 
-                        FrmPostIt3.Visible = False
-                        FrmPostIt3.Close()
+                        FrmPanel4.Visible = False
+                        FrmPanel4.Close()
 
-                    Case "FrmPostIt4"
+                    Case "FrmPanel5"
 
-                        FrmPostIt4.Visible = False
-                        FrmPostIt4.Close()
+                        FrmPanel5.Visible = False
+                        FrmPanel5.Close()
 
-                    Case "FrmPostIt5"
+                    Case "FrmPanel6"
 
-                        FrmPostIt5.Visible = False
-                        FrmPostIt5.Close()
+                        FrmPanel6.Visible = False
+                        FrmPanel6.Close()
 
-                    Case "FrmPostIt6"
+                    Case "FrmPanel7"
 
-                        FrmPostIt6.Visible = False
-                        FrmPostIt6.Close()
+                        FrmPanel7.Visible = False
+                        FrmPanel7.Close()
 
-                    Case "FrmPostIt7"
+                    Case "FrmPanel8"
 
-                        FrmPostIt7.Visible = False
-                        FrmPostIt7.Close()
+                        FrmPanel8.Visible = False
+                        FrmPanel8.Close()
 
-                    Case "FrmPostIt8"
+                    Case "FrmPanel9"
 
-                        FrmPostIt8.Visible = False
-                        FrmPostIt8.Close()
+                        FrmPanel9.Visible = False
+                        FrmPanel9.Close()
                 End Select
 
             Case My.Settings.KeySetFont
@@ -732,7 +739,7 @@ Public Class FrmMain
 
                 End Try
 
-                FrmFont.GetForm(FormReturn, TextBoxFromContainsCONTEST)
+                FrmFont.Show(FormReturn, TextBoxFromContainsCONTEST)
                 FrmFont.Show()
 
             Case My.Settings.KeySetColor
@@ -794,7 +801,7 @@ Public Class FrmMain
 
     ''' <summary>
     ''' Copies the size, font, color and text alignment of the named note into the P_ settings. A
-    ''' name outside FrmPostIt to FrmPostIt8 saves nothing.
+    ''' name outside FrmPanel1 to FrmPanel9 saves nothing.
     ''' </summary>
     Private Shared Sub SaveDefault(ByVal form As String)
 
@@ -802,59 +809,59 @@ Public Class FrmMain
 
         'Save Default
         Select Case form
-            Case "FrmPostIt"
-                My.Settings.P_Size = FrmPostIt.Size
-                My.Settings.P_Font = FrmPostIt.TextBox1.Font
-                My.Settings.P_Color = FrmPostIt.BackColor
-                My.Settings.P_TextAlign = CInt(FrmPostIt.TextBox1.TextAlign)
+            Case "FrmPanel1"
+                My.Settings.P_Size = FrmPanel1.Size
+                My.Settings.P_Font = FrmPanel1.txtTesto.Font
+                My.Settings.P_Color = FrmPanel1.BackColor
+                My.Settings.P_TextAlign = CInt(FrmPanel1.txtTesto.TextAlign)
                 My.Settings.Save()
-            Case "FrmPostIt1"
-                My.Settings.P_Size = FrmPostIt1.Size
-                My.Settings.P_Font = FrmPostIt1.TextBox1.Font
-                My.Settings.P_Color = FrmPostIt1.BackColor
-                My.Settings.P_TextAlign = CInt(FrmPostIt1.TextBox1.TextAlign)
+            Case "FrmPanel2"
+                My.Settings.P_Size = FrmPanel2.Size
+                My.Settings.P_Font = FrmPanel2.txtTesto.Font
+                My.Settings.P_Color = FrmPanel2.BackColor
+                My.Settings.P_TextAlign = CInt(FrmPanel2.txtTesto.TextAlign)
                 My.Settings.Save()
-            Case "FrmPostIt2"
-                My.Settings.P_Size = FrmPostIt2.Size
-                My.Settings.P_Font = FrmPostIt2.TextBox1.Font
-                My.Settings.P_Color = FrmPostIt2.BackColor
-                My.Settings.P_TextAlign = CInt(FrmPostIt2.TextBox1.TextAlign)
+            Case "FrmPanel3"
+                My.Settings.P_Size = FrmPanel3.Size
+                My.Settings.P_Font = FrmPanel3.txtTesto.Font
+                My.Settings.P_Color = FrmPanel3.BackColor
+                My.Settings.P_TextAlign = CInt(FrmPanel3.txtTesto.TextAlign)
                 My.Settings.Save()
-            Case "FrmPostIt3"
-                My.Settings.P_Size = FrmPostIt3.Size
-                My.Settings.P_Font = FrmPostIt3.TextBox1.Font
-                My.Settings.P_Color = FrmPostIt3.BackColor
-                My.Settings.P_TextAlign = CInt(FrmPostIt3.TextBox1.TextAlign)
+            Case "FrmPanel4"
+                My.Settings.P_Size = FrmPanel4.Size
+                My.Settings.P_Font = FrmPanel4.txtTesto.Font
+                My.Settings.P_Color = FrmPanel4.BackColor
+                My.Settings.P_TextAlign = CInt(FrmPanel4.txtTesto.TextAlign)
                 My.Settings.Save()
-            Case "FrmPostIt4"
-                My.Settings.P_Size = FrmPostIt4.Size
-                My.Settings.P_Font = FrmPostIt4.TextBox1.Font
-                My.Settings.P_Color = FrmPostIt4.BackColor
-                My.Settings.P_TextAlign = CInt(FrmPostIt4.TextBox1.TextAlign)
+            Case "FrmPanel5"
+                My.Settings.P_Size = FrmPanel5.Size
+                My.Settings.P_Font = FrmPanel5.txtTesto.Font
+                My.Settings.P_Color = FrmPanel5.BackColor
+                My.Settings.P_TextAlign = CInt(FrmPanel5.txtTesto.TextAlign)
                 My.Settings.Save()
-            Case "FrmPostIt5"
-                My.Settings.P_Size = FrmPostIt5.Size
-                My.Settings.P_Font = FrmPostIt5.TextBox1.Font
-                My.Settings.P_Color = FrmPostIt5.BackColor
-                My.Settings.P_TextAlign = CInt(FrmPostIt5.TextBox1.TextAlign)
+            Case "FrmPanel6"
+                My.Settings.P_Size = FrmPanel6.Size
+                My.Settings.P_Font = FrmPanel6.txtTesto.Font
+                My.Settings.P_Color = FrmPanel6.BackColor
+                My.Settings.P_TextAlign = CInt(FrmPanel6.txtTesto.TextAlign)
                 My.Settings.Save()
-            Case "FrmPostIt6"
-                My.Settings.P_Size = FrmPostIt6.Size
-                My.Settings.P_Font = FrmPostIt6.TextBox1.Font
-                My.Settings.P_Color = FrmPostIt6.BackColor
-                My.Settings.P_TextAlign = CInt(FrmPostIt6.TextBox1.TextAlign)
+            Case "FrmPanel7"
+                My.Settings.P_Size = FrmPanel7.Size
+                My.Settings.P_Font = FrmPanel7.txtTesto.Font
+                My.Settings.P_Color = FrmPanel7.BackColor
+                My.Settings.P_TextAlign = CInt(FrmPanel7.txtTesto.TextAlign)
                 My.Settings.Save()
-            Case "FrmPostIt7"
-                My.Settings.P_Size = FrmPostIt7.Size
-                My.Settings.P_Font = FrmPostIt7.TextBox1.Font
-                My.Settings.P_Color = FrmPostIt7.BackColor
-                My.Settings.P_TextAlign = CInt(FrmPostIt7.TextBox1.TextAlign)
+            Case "FrmPanel8"
+                My.Settings.P_Size = FrmPanel8.Size
+                My.Settings.P_Font = FrmPanel8.txtTesto.Font
+                My.Settings.P_Color = FrmPanel8.BackColor
+                My.Settings.P_TextAlign = CInt(FrmPanel8.txtTesto.TextAlign)
                 My.Settings.Save()
-            Case "FrmPostIt8"
-                My.Settings.P_Size = FrmPostIt8.Size
-                My.Settings.P_Font = FrmPostIt8.TextBox1.Font
-                My.Settings.P_Color = FrmPostIt8.BackColor
-                My.Settings.P_TextAlign = CInt(FrmPostIt8.TextBox1.TextAlign)
+            Case "FrmPanel9"
+                My.Settings.P_Size = FrmPanel9.Size
+                My.Settings.P_Font = FrmPanel9.txtTesto.Font
+                My.Settings.P_Color = FrmPanel9.BackColor
+                My.Settings.P_TextAlign = CInt(FrmPanel9.txtTesto.TextAlign)
                 My.Settings.Save()
 
         End Select
@@ -869,25 +876,25 @@ Public Class FrmMain
         CodePosition = 54
 
         Select Case form
-            Case "FrmPostIt"
-                FrmPostIt.PicRipetition(actualprimary)
+            Case "FrmPanel1"
+                FrmPanel1.G_Add_Seconds(actualprimary)
 
-            Case "FrmPostIt1"
-                FrmPostIt1.PicRipetition(actualprimary)
-            Case "FrmPostIt2"
-                FrmPostIt2.PicRipetition(actualprimary)
-            Case "FrmPostIt3"
-                FrmPostIt3.PicRipetition(actualprimary)
-            Case "FrmPostIt4"
-                FrmPostIt4.PicRipetition(actualprimary)
-            Case "FrmPostIt5"
-                FrmPostIt5.PicRipetition(actualprimary)
-            Case "FrmPostIt6"
-                FrmPostIt6.PicRipetition(actualprimary)
-            Case "FrmPostIt7"
-                FrmPostIt7.PicRipetition(actualprimary)
-            Case "FrmPostIt8"
-                FrmPostIt8.PicRipetition(actualprimary)
+            Case "FrmPanel2"
+                FrmPanel2.G_Add_Seconds(actualprimary)
+            Case "FrmPanel3"
+                FrmPanel3.G_Add_Seconds(actualprimary)
+            Case "FrmPanel4"
+                FrmPanel4.G_Add_Seconds(actualprimary)
+            Case "FrmPanel5"
+                FrmPanel5.G_Add_Seconds(actualprimary)
+            Case "FrmPanel6"
+                FrmPanel6.G_Add_Seconds(actualprimary)
+            Case "FrmPanel7"
+                FrmPanel7.G_Add_Seconds(actualprimary)
+            Case "FrmPanel8"
+                FrmPanel8.G_Add_Seconds(actualprimary)
+            Case "FrmPanel9"
+                FrmPanel9.G_Add_Seconds(actualprimary)
 
 
         End Select
@@ -1048,7 +1055,7 @@ Public Class FrmMain
                             Dbdataadapter.Update(Dbdataset, DbTable)
 
                             'Riattivo il foreground divita
-                            If FrmOn.Visible = True Then Timer_AggiornaLista.Start()
+                            If FrmListN.Visible = True Then Timer_AggiornaLista.Start()
 
                             Exit Sub
 
@@ -1067,7 +1074,7 @@ Public Class FrmMain
                             Dbdataadapter.Update(Dbdataset, DbTable)
 
                             'Riattivo il foreground divita
-                            If FrmOn.Visible = True Then Timer_AggiornaLista.Start()
+                            If FrmListN.Visible = True Then Timer_AggiornaLista.Start()
 
                             Exit Sub
 
@@ -1103,7 +1110,7 @@ Public Class FrmMain
     ''' Centers the first note, in slot order, whose TextBox1 text equals messagi, and colors it
     ''' red. Later notes with the same text are left alone. The check repeats once for each open
     ''' form whose Text equals ResStrings.ScrWwyy, and does not run when there is none. Reading
-    ''' FrmPostIt to FrmPostIt8 creates any default instance not yet created. The sound plays
+    ''' FrmPanel1 to FrmPanel9 creates any default instance not yet created. The sound plays
     ''' whether or not a note matched.
     ''' </summary>
     Private Shared Sub CreateBalloonTo(ByVal messagi As String) 'Aprire post-it che indica avvenuto reminder
@@ -1119,95 +1126,95 @@ Public Class FrmMain
             If form.Text = ResStrings.ScrWwyy Then
 
 
-                If FrmPostIt.TextBox1.Text = messagi Then
+                If FrmPanel1.txtTesto.Text = messagi Then
 
-                    CenterPostiIt(FrmPostIt)
+                    CenterPostiIt(FrmPanel1)
 
-                    FrmPostIt.Label1.BackColor = Color.Red
-                    FrmPostIt.Panel1.BackColor = Color.Red
+                    FrmPanel1.lblData.BackColor = Color.Red
+                    FrmPanel1.lblOra.BackColor = Color.Red
 
-                    FrmPostIt.Label1.ForeColor = Color.White
-                    FrmPostIt.Panel1.ForeColor = Color.White
+                    FrmPanel1.lblData.ForeColor = Color.White
+                    FrmPanel1.lblOra.ForeColor = Color.White
 
-                ElseIf FrmPostIt1.TextBox1.Text = messagi Then
+                ElseIf FrmPanel2.txtTesto.Text = messagi Then
 
-                    CenterPostiIt(FrmPostIt1)
+                    CenterPostiIt(FrmPanel2)
 
-                    FrmPostIt1.Label1.BackColor = Color.Red
-                    FrmPostIt1.Panel1.BackColor = Color.Red
+                    FrmPanel2.lblData.BackColor = Color.Red
+                    FrmPanel2.lblOra.BackColor = Color.Red
 
-                    FrmPostIt1.Label1.ForeColor = Color.White
-                    FrmPostIt1.Panel1.ForeColor = Color.White
+                    FrmPanel2.lblData.ForeColor = Color.White
+                    FrmPanel2.lblOra.ForeColor = Color.White
 
-                ElseIf FrmPostIt2.TextBox1.Text = messagi Then
+                ElseIf FrmPanel3.txtTesto.Text = messagi Then
 
-                    CenterPostiIt(FrmPostIt2)
+                    CenterPostiIt(FrmPanel3)
 
-                    FrmPostIt2.Label1.BackColor = Color.Red
-                    FrmPostIt2.Panel1.BackColor = Color.Red
+                    FrmPanel3.lblData.BackColor = Color.Red
+                    FrmPanel3.lblOra.BackColor = Color.Red
 
-                    FrmPostIt2.Label1.ForeColor = Color.White
-                    FrmPostIt2.Panel1.ForeColor = Color.White
+                    FrmPanel3.lblData.ForeColor = Color.White
+                    FrmPanel3.lblOra.ForeColor = Color.White
 
-                ElseIf FrmPostIt3.TextBox1.Text = messagi Then
+                ElseIf FrmPanel4.txtTesto.Text = messagi Then
 
-                    CenterPostiIt(FrmPostIt3)
+                    CenterPostiIt(FrmPanel4)
 
-                    FrmPostIt3.Label1.BackColor = Color.Red
-                    FrmPostIt3.Panel1.BackColor = Color.Red
+                    FrmPanel4.lblData.BackColor = Color.Red
+                    FrmPanel4.lblOra.BackColor = Color.Red
 
-                    FrmPostIt3.Label1.ForeColor = Color.White
-                    FrmPostIt3.Panel1.ForeColor = Color.White
+                    FrmPanel4.lblData.ForeColor = Color.White
+                    FrmPanel4.lblOra.ForeColor = Color.White
 
-                ElseIf FrmPostIt4.TextBox1.Text = messagi Then
+                ElseIf FrmPanel5.txtTesto.Text = messagi Then
 
-                    CenterPostiIt(FrmPostIt4)
+                    CenterPostiIt(FrmPanel5)
 
-                    FrmPostIt4.Label1.BackColor = Color.Red
-                    FrmPostIt4.Panel1.BackColor = Color.Red
+                    FrmPanel5.lblData.BackColor = Color.Red
+                    FrmPanel5.lblOra.BackColor = Color.Red
 
-                    FrmPostIt4.Label1.ForeColor = Color.White
-                    FrmPostIt4.Panel1.ForeColor = Color.White
+                    FrmPanel5.lblData.ForeColor = Color.White
+                    FrmPanel5.lblOra.ForeColor = Color.White
 
-                ElseIf FrmPostIt5.TextBox1.Text = messagi Then
+                ElseIf FrmPanel6.txtTesto.Text = messagi Then
 
-                    CenterPostiIt(FrmPostIt5)
+                    CenterPostiIt(FrmPanel6)
 
-                    FrmPostIt5.Label1.BackColor = Color.Red
-                    FrmPostIt5.Panel1.BackColor = Color.Red
+                    FrmPanel6.lblData.BackColor = Color.Red
+                    FrmPanel6.lblOra.BackColor = Color.Red
 
-                    FrmPostIt5.Label1.ForeColor = Color.White
-                    FrmPostIt5.Panel1.ForeColor = Color.White
+                    FrmPanel6.lblData.ForeColor = Color.White
+                    FrmPanel6.lblOra.ForeColor = Color.White
 
-                ElseIf FrmPostIt6.TextBox1.Text = messagi Then
+                ElseIf FrmPanel7.txtTesto.Text = messagi Then
 
-                    CenterPostiIt(FrmPostIt6)
+                    CenterPostiIt(FrmPanel7)
 
-                    FrmPostIt6.Label1.BackColor = Color.Red
-                    FrmPostIt6.Panel1.BackColor = Color.Red
+                    FrmPanel7.lblData.BackColor = Color.Red
+                    FrmPanel7.lblOra.BackColor = Color.Red
 
-                    FrmPostIt6.Label1.ForeColor = Color.White
-                    FrmPostIt6.Panel1.ForeColor = Color.White
+                    FrmPanel7.lblData.ForeColor = Color.White
+                    FrmPanel7.lblOra.ForeColor = Color.White
 
-                ElseIf FrmPostIt7.TextBox1.Text = messagi Then
+                ElseIf FrmPanel8.txtTesto.Text = messagi Then
 
-                    CenterPostiIt(FrmPostIt7)
+                    CenterPostiIt(FrmPanel8)
 
-                    FrmPostIt7.Label1.BackColor = Color.Red
-                    FrmPostIt7.Panel1.BackColor = Color.Red
+                    FrmPanel8.lblData.BackColor = Color.Red
+                    FrmPanel8.lblOra.BackColor = Color.Red
 
-                    FrmPostIt7.Label1.ForeColor = Color.White
-                    FrmPostIt7.Panel1.ForeColor = Color.White
+                    FrmPanel8.lblData.ForeColor = Color.White
+                    FrmPanel8.lblOra.ForeColor = Color.White
 
-                ElseIf FrmPostIt8.TextBox1.Text = messagi Then
+                ElseIf FrmPanel9.txtTesto.Text = messagi Then
 
-                    CenterPostiIt(FrmPostIt8)
+                    CenterPostiIt(FrmPanel9)
 
-                    FrmPostIt8.Label1.BackColor = Color.Red
-                    FrmPostIt8.Panel1.BackColor = Color.Red
+                    FrmPanel9.lblData.BackColor = Color.Red
+                    FrmPanel9.lblOra.BackColor = Color.Red
 
-                    FrmPostIt8.Label1.ForeColor = Color.White
-                    FrmPostIt8.Panel1.ForeColor = Color.White
+                    FrmPanel9.lblData.ForeColor = Color.White
+                    FrmPanel9.lblOra.ForeColor = Color.White
 
 
                 End If
@@ -1249,7 +1256,7 @@ Public Class FrmMain
             Else
 
                 'Play voice from syntetc speech
-                FrmSpeechLab.Show()
+                frmSuonoContinuo.Show()
 
             End If
 
@@ -1332,7 +1339,7 @@ Public Class FrmMain
                     'Copio nel db delle stickies morte
                     CreateLogStickie(row)
 
-                    'Cancello n riga FrmPostIt
+                    'Cancello n riga FrmPanel1
                     row.BeginEdit()
                     row.Delete()
                     row.EndEdit()
@@ -1417,7 +1424,7 @@ Public Class FrmMain
             row_(9) = Row(9)
             row_(10) = Row(10)
 
-            'Aggiungo riga FrmPostIt
+            'Aggiungo riga FrmPanel1
             Dbdatatable.Rows.Add(row_)
             Dbdataadapter.Update(Dbdataset, DbTable)
 
@@ -1504,11 +1511,11 @@ Public Class FrmMain
         'Posto e apro che sono previsti
         CodePosition = 70
 
-        If FrmOn.Visible = False Then
-            FrmOn.Show()
+        If FrmListN.Visible = False Then
+            FrmListN.Show()
         Else
             'Porto in primo piano per caso sia stato schiacciato da qualche post-it
-            Globals.BringToFront(FrmOn.Handle)
+            Globals.BringToFront(FrmListN.Handle)
         End If
 
     End Sub
@@ -1519,11 +1526,11 @@ Public Class FrmMain
         'Posto e apro
         CodePosition = 71
 
-        If FrmOff.Visible = False Then
-            FrmOff.Show()
+        If FrmListO.Visible = False Then
+            FrmListO.Show()
         Else
             'Porto in primo piano per caso sia stato schiacciato da qualche post-it
-            Globals.BringToFront(FrmOff.Handle)
+            Globals.BringToFront(FrmListO.Handle)
         End If
 
     End Sub
@@ -1547,10 +1554,10 @@ Public Class FrmMain
     Private Sub ImpostazioneSuoniToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SoundSettingsToolStripMenuItem.Click
 
         CodePosition = 73
-        If FrmPlayer.Visible = False Then
-            FrmPlayer.Show()
+        If FrmSounds.Visible = False Then
+            FrmSounds.Show()
         Else
-            Globals.BringToFront(FrmPlayer.Handle)
+            Globals.BringToFront(FrmSounds.Handle)
 
         End If
 
@@ -1934,18 +1941,18 @@ Public Class FrmMain
 
         CodePosition = 90
 
-        If FrmRecourrences.Visible = False Then
+        If FrmRecurrences.Visible = False Then
 
             Dim ci As CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
 
-            FrmRecourrences.Show()
+            FrmRecurrences.Show()
 
 
             System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(ci.Name)
 
         Else
 
-            Globals.BringToFront(FrmRecourrences.Handle)
+            Globals.BringToFront(FrmRecurrences.Handle)
 
         End If
 
@@ -2044,9 +2051,9 @@ Public Class FrmMain
             If Alerts IsNot Nothing Then
 
 
-                FrmReminder.PictureBox1.Image = SystemIcons.Information.ToBitmap()
-                FrmReminder.TextBox1.Text = ResStrings.Letter01 & ResStrings.Letter22 & Alerts
-                FrmReminder.Show()
+                FrmError.PictureBox1.Image = SystemIcons.Information.ToBitmap()
+                FrmError.lblErrorText.Text = ResStrings.Letter01 & ResStrings.Letter22 & Alerts
+                FrmError.Show()
             End If
             Alerts = Nothing
 
@@ -2074,8 +2081,8 @@ Public Class FrmMain
     ''' </summary>
     Private Sub Timer_AggiornaLista_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles Timer_AggiornaLista.Elapsed
 
-        If FrmOn.Visible = True Then
-            FrmOn.AggiornaLista()
+        If FrmListN.Visible = True Then
+            FrmListN.CaricaGriglia()
         End If
 
     End Sub

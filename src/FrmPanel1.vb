@@ -33,14 +33,14 @@ Partial Public Class FrmPanel1
     Private _Barra_Attiva As Boolean = False
     Private _Show_Barra As Boolean = True
     Protected Overridable Sub MioNome()
-        Me.Name = "FrmPanel"
+        Me.Name = "FrmPanel1"
     End Sub
     Protected Overridable Sub FrmPanelFormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        If FrmMainPanel.Visible Then
-            FrmMainPanel.NoAlarmOn_Click()
+        If FrmMain.Visible Then
+            FrmMain.NoAlarmOn_Click()
         End If
         ' The handle is still valid in FormClosed, so the same key added in Load is removed.
-        ELENCO_PANNELLI.Remove(Me.Handle)
+        OpenedPostitlist.Remove(Me.Handle)
         _Enabled_Write = False
     End Sub
     Private Sub FrmPanel_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
@@ -50,15 +50,15 @@ Partial Public Class FrmPanel1
         Me.pic1.Image = Nothing
     End Sub
     Private Sub FrmPanel_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        EPC_cur = 400
+        CodePosition = 400
         ' Hidden first so the note disappears at once while the wait for the worker and the
         ' database writes below run.
         Me.Visible = False
         If FrmSalvaTesto.Visible Then
             FrmSalvaTesto.Close()
         End If
-        If FrmColori.Visible Then
-            FrmColori.Close()
+        If FrmColor.Visible Then
+            FrmColor.Close()
         End If
         If LOCK_FRM_Lavag Then
             FrmLavagna.Close()
@@ -94,7 +94,7 @@ Partial Public Class FrmPanel1
     End Sub
 
     ''' <summary>
-    ''' Must be called before the form loads when er_no_alarm is 2 or 3, since Load reads this row
+    ''' Must be called before the form loads when LaunchFromWhere is 2 or 3, since Load reads this row
     ''' and then releases it.
     ''' </summary>
     Friend Sub SetDR(ByVal be_dr_panel As DataRow)
@@ -109,9 +109,9 @@ Partial Public Class FrmPanel1
         _DateTime = _DateTime.AddHours(+12)
     End Sub
     Private Sub FrmPanelSetup(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        EPC_cur = 401
+        CodePosition = 401
         Me.MioNome()
-        ELENCO_PANNELLI.Add(Me.Handle)
+        OpenedPostitlist.Add(Me.Handle)
         Me.lblResize.Anchor = AnchorStyles.Right Or AnchorStyles.Bottom
         Me.txtTesto.BackColor = Me.BackColor
         '
@@ -119,11 +119,11 @@ Partial Public Class FrmPanel1
         ' il pannello è stato generato cliccando sulla scrivania
         ' con il tasto destro del mouse
         '
-        Select Case er_no_alarm
+        Select Case LaunchFromWhere
             ' Cases 1 and 4 use the default settings with a new alarm, cases 2 and 3 read the row
             ' passed to SetDR; any other value leaves the designer defaults.
             Case 1
-                EPC_cur = 402
+                CodePosition = 402
                 _TheDateTime = Now
                 ' The alarm is the creation time with the seconds removed, e.g. 10:15:42.300 gives
                 ' 10:15:00.300, so it never lies after the creation time; a note whose alarm is
@@ -134,18 +134,18 @@ Partial Public Class FrmPanel1
                 If _TheAlarmDateTime = _TheDateTime Then
                     _TheAlarmDateTime = _TheAlarmDateTime.AddSeconds(-60)
                 End If
-                Me.Size = FrmSetupDefault_Panel.P_Size
-                Me.BackColor = FrmSetupDefault_Panel.P_Color
-                Me.txtTesto.Font = FrmSetupDefault_Panel.P_Font
+                Me.Size = My.Settings.P_Size
+                Me.BackColor = My.Settings.P_Color
+                Me.txtTesto.Font = My.Settings.P_Font
                 '
                 '
                 _Font_Height = Me.txtTesto.Font.Height
                 '
                 '
                 '
-                Me.txtTesto.TextAlign = FrmSetupDefault_Panel.P_TextAlign
+                Me.txtTesto.TextAlign = My.Settings.P_TextAlign
                 Me.txtTesto.BackColor = Me.BackColor
-                Me.lblData.Text = _TheAlarmDateTime.ToString(FrmSetupDefault_Panel.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
+                Me.lblData.Text = _TheAlarmDateTime.ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
                 Me.lblOra.Text = _TheAlarmDateTime.ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture)
                 '
                 ' Caso 2
@@ -154,7 +154,7 @@ Partial Public Class FrmPanel1
                 ' durante la prima onstance di istanziazione (MDI_MainForm_Shown
                 '
             Case 2
-                EPC_cur = 404
+                CodePosition = 404
                 _TheDateTime = CDate(_DR_Panel.ItemArray(0))
                 _TheAlarmDateTime = CDate(_DR_Panel.ItemArray(1))
                 Me.Width = CInt(_DR_Panel.ItemArray(2))
@@ -169,7 +169,7 @@ Partial Public Class FrmPanel1
                 Me.txtTesto.Text = _DR_Panel.ItemArray(7).ToString
                 Me.txtTesto.TextAlign = CType(CInt(_DR_Panel.ItemArray(6)), HorizontalAlignment)
                 Me.txtTesto.BackColor = Me.BackColor
-                Me.lblData.Text = _TheAlarmDateTime.ToString(FrmSetupDefault_Panel.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
+                Me.lblData.Text = _TheAlarmDateTime.ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
                 Me.lblOra.Text = _TheAlarmDateTime.ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture)
                 Me.lblData.BackColor = Color.Red
                 Me.lblOra.BackColor = Color.Red
@@ -190,7 +190,7 @@ Partial Public Class FrmPanel1
                 '
                 '
             Case 3
-                EPC_cur = 406
+                CodePosition = 406
                 _TheDateTime = CDate(_DR_Panel.ItemArray(0))
                 _TheAlarmDateTime = CDate(_DR_Panel.ItemArray(1))
                 Me.Width = CInt(_DR_Panel.ItemArray(2))
@@ -205,7 +205,7 @@ Partial Public Class FrmPanel1
                 Me.txtTesto.Text = _DR_Panel.ItemArray(7).ToString
                 Me.txtTesto.TextAlign = CType(CInt(_DR_Panel.ItemArray(6)), HorizontalAlignment)
                 Me.txtTesto.BackColor = Me.BackColor
-                Me.lblData.Text = _TheAlarmDateTime.ToString(FrmSetupDefault_Panel.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
+                Me.lblData.Text = _TheAlarmDateTime.ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
                 Me.lblOra.Text = _TheAlarmDateTime.ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture)
                 '
                 ' svuoto la datrow
@@ -216,29 +216,29 @@ Partial Public Class FrmPanel1
                 ' se non scritta non viene salvata dentro l'archivio
                 '
             Case 4
-                EPC_cur = 408
+                CodePosition = 408
                 _TheDateTime = Now
                 _TheAlarmDateTime = _DateTime.AddSeconds(-_DateTime.Second)
                 If _TheAlarmDateTime = _TheDateTime Then
                     _TheAlarmDateTime = _TheAlarmDateTime.AddSeconds(-60)
                 End If
-                Me.Size = FrmSetupDefault_Panel.P_Size
-                Me.BackColor = FrmSetupDefault_Panel.P_Color
-                Me.txtTesto.Font = FrmSetupDefault_Panel.P_Font
+                Me.Size = My.Settings.P_Size
+                Me.BackColor = My.Settings.P_Color
+                Me.txtTesto.Font = My.Settings.P_Font
                 '
                 '
                 _Font_Height = Me.txtTesto.Font.Height
                 '
                 '
-                Me.txtTesto.TextAlign = FrmSetupDefault_Panel.P_TextAlign
+                Me.txtTesto.TextAlign = My.Settings.P_TextAlign
                 Me.txtTesto.BackColor = Me.BackColor
-                Me.lblData.Text = _TheAlarmDateTime.ToString(FrmSetupDefault_Panel.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
+                Me.lblData.Text = _TheAlarmDateTime.ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
                 Me.lblOra.Text = _TheAlarmDateTime.ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture)
         End Select
         '
         '
         Me.lblOra.Left = Me.Width - Me.lblOra.Width - 12
-        EPC_cur = 410
+        CodePosition = 410
         ' A new note sharing Top or Left with another open note is shifted 10 px down or right;
         ' each note is compared once, so after a shift it can still line up with one checked
         ' earlier.
@@ -258,7 +258,7 @@ Partial Public Class FrmPanel1
     End Sub
     Private Sub FrmPanelShown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         '
-        LOCK_PANEL(Me.Handle)
+        Globals.BringToFront(Me.Handle)
         '
         _Enabled_Write = False
         '
@@ -266,7 +266,7 @@ Partial Public Class FrmPanel1
         Me.txtTesto.Select()
     End Sub
     Private Sub lblResize_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblResize.MouseDown
-        EPC_cur = 414
+        CodePosition = 414
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ' Capture is released first, otherwise the label keeps the mouse and the system sizing
             ' loop does not get the drag.
@@ -278,7 +278,7 @@ Partial Public Class FrmPanel1
         End If
     End Sub
     Private Sub FrmPanel_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
-        EPC_cur = 416
+        CodePosition = 416
         Me.SuspendLayout()
         Me.lblData.Left = 12
         Me.lblData.Top = Me.Height - Me.lblData.Height - 6
@@ -484,7 +484,7 @@ Partial Public Class FrmPanel1
         End If
         ' No save is scheduled while the colour window is open, or while the time label shows
         ' white text, the state set for notes reopened from backup and for alarms already past.
-        If FrmColori.Visible Then
+        If FrmColor.Visible Then
             Exit Sub
         End If
         If Me.lblOra.ForeColor = Color.White Then
@@ -502,7 +502,7 @@ Partial Public Class FrmPanel1
         Timer_Salva.Start()
     End Sub
     Private Sub FrmPanel_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LocationChanged
-        EPC_cur = 420
+        CodePosition = 420
         If _TextChanged Then
             If Me.txtTesto.Text.Trim.Length > 0 Then
                 ' Cleared before the worker starts so edits made during the save mark the note
@@ -520,16 +520,16 @@ Partial Public Class FrmPanel1
         End If
         ' A note dragged within 20 px of the left edge or more than 20 px past the right edge of
         ' the screen is closed, which goes through FormClosing and saves or archives it.
-        If Me.Left < 20 OrElse Me.Right > SCREAN_X + 20 Then
+        If Me.Left < 20 OrElse Me.Right > Screen1Primary + 20 Then
             Me.Close()
             Exit Sub
         End If
         '
-        If Me.Bottom > SCREAN_Y + 20 Then
+        If Me.Bottom > Screen.PrimaryScreen.Bounds.Height + 20 Then
             If Me.txtTesto.Text.Trim.Length > 0 Then
-                If FrmSetupDefault_Panel.ShowDelete Then
-                    FrmMsgBoxYN.ShowDialog()
-                    If FrmMsgBoxYN.DialogResult = Windows.Forms.DialogResult.Yes Then
+                If My.Settings.ShowDelete Then
+                    FrmDelete.ShowDialog()
+                    If FrmDelete.DialogResult = Windows.Forms.DialogResult.Yes Then
                         _ForceClose = True
                         Me.Close()
                         Exit Sub
@@ -562,11 +562,11 @@ Partial Public Class FrmPanel1
     ''' font style; Load reads the same positions.
     ''' </summary>
     Private Sub SalvaData(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BW_Salva.DoWork
-        EPC_cur = 422
+        CodePosition = 422
         Dim String_Connection As String
         Dim String_Table As String
-        String_Connection = DB_path & DB_Name
-        String_Table = Tables_DB(0)
+        String_Connection = LogPath & Dbname
+        String_Table = DbTablename
         Dim UCM_DataAdapter As System.Data.OleDb.OleDbDataAdapter = Nothing
         Dim OLE_Connection As System.Data.OleDb.OleDbConnection = Nothing
         Dim UCM_DS As DataSet = Nothing
@@ -638,7 +638,7 @@ Partial Public Class FrmPanel1
                 UCM_DataAdapter.Update(UCM_DS, String_Table)
             End If
         Catch ex As Exception
-            EPC_cur = 424
+            CodePosition = 424
             ' A failed save marks the note dirty again so the next timer tick or move retries it.
             _TextChanged = True
             Threading.Thread.Sleep(200)
@@ -656,11 +656,11 @@ Partial Public Class FrmPanel1
     ''' errors are swallowed.
     ''' </summary>
     Private Sub Rimuovi_Data()
-        EPC_cur = 426
+        CodePosition = 426
         Dim String_Connection As String
         Dim String_Table As String
-        String_Connection = DB_path & DB_Name
-        String_Table = Tables_DB(0)
+        String_Connection = LogPath & Dbname
+        String_Table = DbTablename
         Dim UCM_DataAdapter As System.Data.OleDb.OleDbDataAdapter = Nothing
         Dim OLE_Connection As System.Data.OleDb.OleDbConnection = Nothing
         Dim UCM_DS As DataSet = Nothing
@@ -692,7 +692,7 @@ Partial Public Class FrmPanel1
                 UCM_DataAdapter.Update(UCM_DS, String_Table)
             End If
         Catch ex As Exception
-            EPC_cur = 428
+            CodePosition = 428
         Finally
             OLE_Connection.Close()
             If UCM_DataAdapter IsNot Nothing Then UCM_DataAdapter.Dispose()
@@ -710,11 +710,11 @@ Partial Public Class FrmPanel1
     ''' the font columns come from the default panel settings.
     ''' </summary>
     Private Sub RendiScadutoPanel()
-        EPC_cur = 430
+        CodePosition = 430
         Dim String_Connection As String
         Dim String_Table As String
-        String_Connection = DB_path & DB_Name_Scadute
-        String_Table = Tables_DB(0)
+        String_Connection = LogPath & DbnameLogs
+        String_Table = DbTablename
         Dim UCM_DataAdapter As System.Data.OleDb.OleDbDataAdapter = Nothing
         Dim OLE_Connection As System.Data.OleDb.OleDbConnection = Nothing
         Dim UCM_DS As DataSet = Nothing
@@ -738,17 +738,17 @@ Partial Public Class FrmPanel1
             DR_Riga_Panel.Item(2) = Me.Width
             DR_Riga_Panel.Item(3) = Me.Height
             DR_Riga_Panel.Item(4) = Me.BackColor.ToArgb
-            DR_Riga_Panel.Item(5) = FrmSetupDefault_Panel.P_Font.FontFamily.Name.Trim
+            DR_Riga_Panel.Item(5) = My.Settings.P_Font.FontFamily.Name.Trim
             DR_Riga_Panel.Item(6) = CInt(Me.txtTesto.TextAlign)
             DR_Riga_Panel.Item(7) = Me.txtTesto.Text
             DR_Riga_Panel.Item(8) = 2
-            DR_Riga_Panel.Item(9) = FrmSetupDefault_Panel.P_Font.Size
-            DR_Riga_Panel.Item(10) = FrmSetupDefault_Panel.P_Font.Style
+            DR_Riga_Panel.Item(9) = My.Settings.P_Font.Size
+            DR_Riga_Panel.Item(10) = My.Settings.P_Font.Style
             UCM_DataTable.Rows.Add(DR_Riga_Panel)
             UCM_DataAdapter.Update(UCM_DS, String_Table)
             '
         Catch ex As Exception
-            EPC_cur = 432
+            CodePosition = 432
         Finally
             OLE_Connection.Close()
             If UCM_DataAdapter IsNot Nothing Then UCM_DataAdapter.Dispose()
@@ -766,13 +766,13 @@ Partial Public Class FrmPanel1
     '
     Friend Sub G_Add_Seconds(ByVal e_value As Integer)
         '
-        EPC_cur = 434
+        CodePosition = 434
         '
         _TextChanged = True
         _TheAlarmDateTime = _TheAlarmDateTime.AddSeconds(e_value)
         Me.lblData.SuspendLayout()
         Me.lblOra.SuspendLayout()
-        Me.lblData.Text = _TheAlarmDateTime.ToString(FrmSetupDefault_Panel.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
+        Me.lblData.Text = _TheAlarmDateTime.ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
         Me.lblOra.Text = _TheAlarmDateTime.ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture)
         ' A past alarm shows white on maroon, which also stops text edits from scheduling an
         ' autosave.
@@ -792,20 +792,20 @@ Partial Public Class FrmPanel1
     End Sub
     Friend Sub G_Update_ora_panel(ByVal be_value As DateTime)
         '
-        EPC_cur = 436
+        CodePosition = 436
         '
         _TextChanged = True
-        Me.lblData.Text = be_value.ToString(FrmSetupDefault_Panel.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
+        Me.lblData.Text = be_value.ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
         Me.lblOra.Text = be_value.ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture)
         ' Unlike G_Add_Seconds, the label colours are not updated here.
         Me._TheAlarmDateTime = be_value
     End Sub
     Private Sub SalvaSetupPanel()
-        EPC_cur = 438
+        CodePosition = 438
         Dim String_Connection As String
         Dim String_Table As String
-        String_Connection = DB_path & DB_Name
-        String_Table = Tables_DB(0)
+        String_Connection = LogPath & Dbname
+        String_Table = DbTablename
         '
         Dim UCM_DataAdapter As System.Data.OleDb.OleDbDataAdapter = Nothing
         Dim OLE_Connection As System.Data.OleDb.OleDbConnection = Nothing
@@ -854,7 +854,7 @@ Partial Public Class FrmPanel1
                 DR_Riga_Panel.Item(3) = Me.Height
                 DR_Riga_Panel.Item(4) = Me.BackColor.ToArgb
                 Dim _TypeConverter As System.ComponentModel.TypeConverter = System.ComponentModel.TypeDescriptor.GetConverter(GetType(Font))
-                Dim _FontString As String = _TypeConverter.ConvertToString(FrmSetupDefault_Panel.P_Font)
+                Dim _FontString As String = _TypeConverter.ConvertToString(My.Settings.P_Font)
                 DR_Riga_Panel.Item(5) = _FontString.Trim
                 _TypeConverter = Nothing
                 _FontString = Nothing
@@ -865,7 +865,7 @@ Partial Public Class FrmPanel1
                 UCM_DataAdapter.Update(UCM_DS, String_Table)
             End If
         Catch ex As Exception
-            EPC_cur = 440
+            CodePosition = 440
         Finally
             OLE_Connection.Close()
             If UCM_DataAdapter IsNot Nothing Then UCM_DataAdapter.Dispose()

@@ -6,7 +6,7 @@ Public Class FrmPanel2
     Protected Overrides Sub MioNome()
 
         ' Keep unique among panels so each can be told apart.
-        Name = "Panel2"
+        Name = "FrmPanel2"
 
     End Sub
 

@@ -6,7 +6,7 @@ Public Class FrmPanel3
     Protected Overrides Sub MioNome()
 
         ' Keep unique among panels so each can be told apart.
-        Name = "Panel3"
+        Name = "FrmPanel3"
 
     End Sub
 

@@ -6,7 +6,7 @@ Public Class FrmPanel4
     Protected Overrides Sub MioNome()
 
         ' Keep unique among panels so each can be told apart.
-        Name = "Panel4"
+        Name = "FrmPanel4"
 
     End Sub
 

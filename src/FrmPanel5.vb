@@ -6,7 +6,7 @@ Public Class FrmPanel5
     Protected Overrides Sub MioNome()
 
         ' Keep unique among panels so each can be told apart.
-        Name = "Panel5"
+        Name = "FrmPanel5"
 
     End Sub
 

@@ -6,7 +6,7 @@ Public Class FrmPanel6
     Protected Overrides Sub MioNome()
 
         ' Keep unique among panels so each can be told apart.
-        Name = "Panel6"
+        Name = "FrmPanel6"
 
     End Sub
 

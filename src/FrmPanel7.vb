@@ -6,7 +6,7 @@ Public Class FrmPanel7
     Protected Overrides Sub MioNome()
 
         ' Keep unique among panels so each can be told apart.
-        Name = "Panel7"
+        Name = "FrmPanel7"
 
     End Sub
 

@@ -6,7 +6,7 @@ Public Class FrmPanel8
     Protected Overrides Sub MioNome()
 
         ' Keep unique among panels so each can be told apart.
-        Name = "Panel8"
+        Name = "FrmPanel8"
 
     End Sub
 

@@ -6,7 +6,7 @@ Public Class FrmPanel9
     Protected Overrides Sub MioNome()
 
         ' Keep unique among panels so each can be told apart.
-        Name = "Panel9"
+        Name = "FrmPanel9"
 
     End Sub
 

@@ -22,27 +22,41 @@ Public Class FrmRecurrences
     End Sub 'New
 
     Private Sub FrmRecurrences_Shown(sender As Object, e As EventArgs) Handles Me.Shown
-        StaticBehaviour.Check = 241
-        StaticBehaviour.SetWindowPos(Me.Handle)
+        CodePosition = 241
+        Globals.BringToFront(Me.Handle)
         btnClose.Select()
         Unloading = False
+    End Sub
+
+    Private Sub FrmRecurrences_Load(sender As Object, e As EventArgs)
+        Me.Icon = My.Resources.Icona1
+        chkNotify.Checked = My.Settings.Notify
+        cmbDays.Text = My.Settings.NotifyDays.ToString(CultureInfo.InvariantCulture)
+        cmbDays2.Text = My.Settings.NotifyDays2.ToString(CultureInfo.InvariantCulture)
+        Load_Form_Personalization()
+    End Sub
+
+    Private Sub MonthCalendar1_DayClick(sender As Object, e As DayClickEventArgs)
+        datasel = e.Date
+        cmbData.Text = datasel.ToString(My.Settings.FormatoDate, CultureInfo.InvariantCulture)
+        Me.MonthCalendar1.Visible = False
     End Sub
 
     Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
         ' Both notice lists are DropDownLists, so their Text is an item or empty. CInt on empty
         ' text throws, so each list needs a selection before closing.
-        Preferenze.Notify = chkNotify.Checked
-        Preferenze.NotifyDays = CInt(cmbDays.Text)
-        Preferenze.NotifyDays2 = CInt(cmbDays2.Text)
-        Preferenze.Save()
+        My.Settings.Notify = chkNotify.Checked
+        My.Settings.NotifyDays = CInt(cmbDays.Text)
+        My.Settings.NotifyDays2 = CInt(cmbDays2.Text)
+        My.Settings.Save()
 
         Me.Close()
     End Sub
 
     Private Sub Load_Form_Personalization()
-        StaticBehaviour.Check = 242
+        CodePosition = 242
 
-        Dim file As String = StaticBehaviour.StickiesFolder & n.ft(-1149337606)
+        Dim file As String = LogPath & n.ft(-1149337606)
         Dim table As String = n.ft(-1149337620)
         Dim cn As OleDbConnection = Nothing
         Dim da As OleDbDataAdapter = Nothing
@@ -86,10 +100,10 @@ Public Class FrmRecurrences
                 Dim ddate1 As Date = CDate(row.ItemArray(1))
                 Dim dateString1 As String
 
-                If (Preferenze.FormatoDate.StartsWith(n.ft(-1149343706), StringComparison.Ordinal) OrElse Preferenze.FormatoDate.StartsWith(n.ft(-1149343698), StringComparison.Ordinal)) Then
-                    dateString1 = ddate1.Month.ToString(CultureInfo.CurrentCulture) & StaticBehaviour.DayMonthSeparator & ddate1.Day.ToString(CultureInfo.CurrentCulture)
+                If (My.Settings.FormatoDate.StartsWith(n.ft(-1149343706), StringComparison.Ordinal) OrElse My.Settings.FormatoDate.StartsWith(n.ft(-1149343698), StringComparison.Ordinal)) Then
+                    dateString1 = ddate1.Month.ToString(CultureInfo.CurrentCulture) & ResStrings.DayMonthSeparator & ddate1.Day.ToString(CultureInfo.CurrentCulture)
                 Else
-                    dateString1 = ddate1.Day.ToString(CultureInfo.CurrentCulture) & StaticBehaviour.DayMonthSeparator & ddate1.Month.ToString(CultureInfo.CurrentCulture)
+                    dateString1 = ddate1.Day.ToString(CultureInfo.CurrentCulture) & ResStrings.DayMonthSeparator & ddate1.Month.ToString(CultureInfo.CurrentCulture)
                 End If
 
                 Dim ddate As Date = CDate(row.ItemArray(1))
@@ -111,7 +125,7 @@ Public Class FrmRecurrences
 
                 ' Values must follow the column order C2, C3, Notify, Cancel, VereDate. Column 4
                 ' is the sort key.
-                Me.DataGrid1.Rows.Add(dateString1, row.ItemArray(2), state, Captions.DeleteText, dateString)
+                Me.DataGrid1.Rows.Add(dateString1, row.ItemArray(2), state, ResStrings.DeleteText, dateString)
 
             Next row
 
@@ -121,7 +135,7 @@ Public Class FrmRecurrences
         Catch ex As Exception
 
             ' Any failure is swallowed, and the grid keeps whatever rows were added before it.
-            StaticBehaviour.Check = 243
+            CodePosition = 243
 
         Finally
 
@@ -147,16 +161,16 @@ Public Class FrmRecurrences
     End Sub
 
     Private Sub btnAdd_Click(sender As Object, e As EventArgs) Handles btnAdd.Click
-        StaticBehaviour.Check = 244
+        CodePosition = 244
 
         ' Only an exactly empty string is rejected. Text made only of spaces is stored.
         If Me.txtRecourrence.Text = String.Empty Then
 
 
-            Forms_Mod.frmParent.Alert.PictureBox1.Image = SystemIcons.Exclamation.ToBitmap()
-            Forms_Mod.frmParent.Alert.Label1.Text = Messages.EmptyRecurrence
-            Forms_Mod.frmParent.Alert.ShowDialog()
-            Forms_Mod.frmParent.Alert.Dispose()
+            FrmError.PictureBox1.Image = SystemIcons.Exclamation.ToBitmap()
+            FrmError.lblErrorText.Text = ResStrings.EmptyRecurrence
+            FrmError.ShowDialog()
+            FrmError.Dispose()
 
             Exit Sub
         End If
@@ -175,9 +189,9 @@ Public Class FrmRecurrences
     End Sub
 
     Private Sub Add_record_to_Database()
-        StaticBehaviour.Check = 245
+        CodePosition = 245
 
-        Dim file As String = StaticBehaviour.StickiesFolder & n.ft(-1149337606)
+        Dim file As String = LogPath & n.ft(-1149337606)
         Dim table As String = n.ft(-1149337620)
         Dim cn As OleDbConnection = Nothing
         Dim da As OleDbDataAdapter = Nothing
@@ -227,7 +241,7 @@ Public Class FrmRecurrences
 
         Catch ex As Exception
 
-            StaticBehaviour.Check = 246
+            CodePosition = 246
 
         Finally
 
@@ -253,7 +267,7 @@ Public Class FrmRecurrences
     End Sub
 
     Private Sub DataGrid1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGrid1.CellClick
-        StaticBehaviour.Check = 247
+        CodePosition = 247
 
         ' Only clicks in the button column (index 3) delete. Clicks elsewhere are ignored.
         If DataGrid1.CurrentCell.ColumnIndex <> 3 Then Exit Sub
@@ -269,9 +283,9 @@ Public Class FrmRecurrences
     ''' Shared because it touches no form state.
     ''' </summary>
     Private Shared Sub Delete_Record(ddate As Date, test As String)
-        StaticBehaviour.Check = 248
+        CodePosition = 248
 
-        Dim file As String = StaticBehaviour.StickiesFolder & n.ft(-1149337606)
+        Dim file As String = LogPath & n.ft(-1149337606)
         Dim table As String = n.ft(-1149337620)
 
         Dim cn As OleDbConnection = Nothing
@@ -323,7 +337,7 @@ Public Class FrmRecurrences
 
         Catch ex As Exception
 
-            StaticBehaviour.Check = 249
+            CodePosition = 249
 
         Finally
 
@@ -402,7 +416,7 @@ Public Class FrmRecurrences
     End Sub
 
     Private Sub MonthCalendar1_VisibleChanged(sender As Object, e As EventArgs) Handles MonthCalendar1.VisibleChanged
-        StaticBehaviour.Check = 251
+        CodePosition = 251
 
         If Unloading Then
             Return
@@ -472,9 +486,9 @@ Public Class FrmRecurrences
         ' second 10 is rejected.
         If CInt(cmbDays2.Text) > CInt(cmbDays.Text) Then
 
-            Forms_Mod.frmParent.Alert.PictureBox1.Image = SystemIcons.Information.ToBitmap()
-            Forms_Mod.frmParent.Alert.Label1.Text = Messages.SecondNoticeTooLate
-            Forms_Mod.frmParent.Alert.ShowDialog()
+            FrmError.PictureBox1.Image = SystemIcons.Information.ToBitmap()
+            FrmError.lblErrorText.Text = ResStrings.SecondNoticeTooLate
+            FrmError.ShowDialog()
 
             ' Setting Text raises this handler again, so the reset value is checked against
             ' cmbDays too.
@@ -490,9 +504,9 @@ Public Class FrmRecurrences
 
         If CInt(cmbDays2.Text) > CInt(cmbDays.Text) Then
 
-            Forms_Mod.frmParent.Alert.PictureBox1.Image = SystemIcons.Information.ToBitmap()
-            Forms_Mod.frmParent.Alert.Label1.Text = Messages.FirstNoticeTooEarly
-            Forms_Mod.frmParent.Alert.ShowDialog()
+            FrmError.PictureBox1.Image = SystemIcons.Information.ToBitmap()
+            FrmError.lblErrorText.Text = ResStrings.FirstNoticeTooEarly
+            FrmError.ShowDialog()
 
             ' The first notice is raised to match the second, for example 5 becomes 10. This
             ' requires that value to exist in cmbDays. After this the two are equal, so the

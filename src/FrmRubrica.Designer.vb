@@ -99,9 +99,9 @@ Partial Class FrmRubrica
         Me.TabPage1.BackColor = System.Drawing.SystemColors.Control
         Me.TabPage1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         resources.ApplyResources(Me.TabPage1, "TabPage1")
-        Me.TabPage1.ImageKey = uText
+        Me.TabPage1.ImageKey = ResStrings.uText
         Me.TabPage1.Name = "TabPage1"
-        Me.TabPage1.ToolTipText = uText
+        Me.TabPage1.ToolTipText = ResStrings.uText
         '
         'DGW1
         '
@@ -123,7 +123,7 @@ Partial Class FrmRubrica
         resources.ApplyResources(Me.Testo, "Testo")
         Me.Testo.Name = "Testo"
         Me.Testo.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Testo.ToolTipText = uText
+        Me.Testo.ToolTipText = ResStrings.uText
         '
         'Numero
         '
@@ -131,7 +131,7 @@ Partial Class FrmRubrica
         resources.ApplyResources(Me.Numero, "Numero")
         Me.Numero.Name = "Numero"
         Me.Numero.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Numero.ToolTipText = uText
+        Me.Numero.ToolTipText = ResStrings.uText
         '
         'Panel1
         '
@@ -161,7 +161,7 @@ Partial Class FrmRubrica
         resources.ApplyResources(Me.DataGridViewTextBoxColumn1, "DataGridViewTextBoxColumn1")
         Me.DataGridViewTextBoxColumn1.Name = "DataGridViewTextBoxColumn1"
         Me.DataGridViewTextBoxColumn1.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.DataGridViewTextBoxColumn1.ToolTipText = uText
+        Me.DataGridViewTextBoxColumn1.ToolTipText = ResStrings.uText
         '
         'DataGridViewTextBoxColumn2
         '
@@ -169,7 +169,7 @@ Partial Class FrmRubrica
         resources.ApplyResources(Me.DataGridViewTextBoxColumn2, "DataGridViewTextBoxColumn2")
         Me.DataGridViewTextBoxColumn2.Name = "DataGridViewTextBoxColumn2"
         Me.DataGridViewTextBoxColumn2.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.DataGridViewTextBoxColumn2.ToolTipText = uText
+        Me.DataGridViewTextBoxColumn2.ToolTipText = ResStrings.uText
         '
         'txtSearch
         '
@@ -180,21 +180,21 @@ Partial Class FrmRubrica
         '
         Me.BtnClose.BackColor = System.Drawing.Color.Gainsboro
         resources.ApplyResources(Me.BtnClose, "BtnClose")
-        Me.BtnClose.ImageKey = uText
+        Me.BtnClose.ImageKey = ResStrings.uText
         Me.BtnClose.Name = "BtnClose"
         Me.BtnClose.UseVisualStyleBackColor = False
         '
         'Label1
         '
         resources.ApplyResources(Me.Label1, "Label1")
-        Me.Label1.ImageKey = uText
+        Me.Label1.ImageKey = ResStrings.uText
         Me.Label1.Name = "Label1"
         '
         'btnSearch
         '
         Me.btnSearch.BackColor = System.Drawing.Color.Gainsboro
         resources.ApplyResources(Me.btnSearch, "btnSearch")
-        Me.btnSearch.ImageKey = uText
+        Me.btnSearch.ImageKey = ResStrings.uText
         Me.btnSearch.Name = "btnSearch"
         Me.btnSearch.UseVisualStyleBackColor = False
         '
@@ -202,167 +202,167 @@ Partial Class FrmRubrica
         '
         Me.btnNext.BackColor = System.Drawing.Color.Gainsboro
         resources.ApplyResources(Me.btnNext, "btnNext")
-        Me.btnNext.ImageKey = uText
+        Me.btnNext.ImageKey = ResStrings.uText
         Me.btnNext.Name = "btnNext"
         Me.btnNext.UseVisualStyleBackColor = False
         '
         'TabPage2
         '
         resources.ApplyResources(Me.TabPage2, "TabPage2")
-        Me.TabPage2.ImageKey = uText
+        Me.TabPage2.ImageKey = ResStrings.uText
         Me.TabPage2.Name = "TabPage2"
-        Me.TabPage2.ToolTipText = uText
+        Me.TabPage2.ToolTipText = ResStrings.uText
         Me.TabPage2.UseVisualStyleBackColor = True
         '
         'TabPage3
         '
-        Me.TabPage3.ImageKey = uText
+        Me.TabPage3.ImageKey = ResStrings.uText
         resources.ApplyResources(Me.TabPage3, "TabPage3")
         Me.TabPage3.Name = "TabPage3"
-        Me.TabPage3.ToolTipText = uText
+        Me.TabPage3.ToolTipText = ResStrings.uText
         '
         'TabPage4
         '
-        Me.TabPage4.ImageKey = uText
+        Me.TabPage4.ImageKey = ResStrings.uText
         resources.ApplyResources(Me.TabPage4, "TabPage4")
         Me.TabPage4.Name = "TabPage4"
-        Me.TabPage4.ToolTipText = uText
+        Me.TabPage4.ToolTipText = ResStrings.uText
         Me.TabPage4.UseVisualStyleBackColor = True
         '
         'TabPage5
         '
-        Me.TabPage5.ImageKey = uText
+        Me.TabPage5.ImageKey = ResStrings.uText
         resources.ApplyResources(Me.TabPage5, "TabPage5")
         Me.TabPage5.Name = "TabPage5"
-        Me.TabPage5.ToolTipText = uText
+        Me.TabPage5.ToolTipText = ResStrings.uText
         Me.TabPage5.UseVisualStyleBackColor = True
         '
         'TabPage6
         '
-        Me.TabPage6.ImageKey = uText
+        Me.TabPage6.ImageKey = ResStrings.uText
         resources.ApplyResources(Me.TabPage6, "TabPage6")
         Me.TabPage6.Name = "TabPage6"
-        Me.TabPage6.ToolTipText = uText
+        Me.TabPage6.ToolTipText = ResStrings.uText
         Me.TabPage6.UseVisualStyleBackColor = True
         '
         'TabPage7
         '
-        Me.TabPage7.ImageKey = uText
+        Me.TabPage7.ImageKey = ResStrings.uText
         resources.ApplyResources(Me.TabPage7, "TabPage7")
         Me.TabPage7.Name = "TabPage7"
-        Me.TabPage7.ToolTipText = uText
+        Me.TabPage7.ToolTipText = ResStrings.uText
         Me.TabPage7.UseVisualStyleBackColor = True
         '
         'TabPage8
         '
-        Me.TabPage8.ImageKey = uText
+        Me.TabPage8.ImageKey = ResStrings.uText
         resources.ApplyResources(Me.TabPage8, "TabPage8")
         Me.TabPage8.Name = "TabPage8"
-        Me.TabPage8.ToolTipText = uText
+        Me.TabPage8.ToolTipText = ResStrings.uText
         Me.TabPage8.UseVisualStyleBackColor = True
         '
         'TabPage9
         '
-        Me.TabPage9.ImageKey = uText
+        Me.TabPage9.ImageKey = ResStrings.uText
         resources.ApplyResources(Me.TabPage9, "TabPage9")
         Me.TabPage9.Name = "TabPage9"
-        Me.TabPage9.ToolTipText = uText
+        Me.TabPage9.ToolTipText = ResStrings.uText
         Me.TabPage9.UseVisualStyleBackColor = True
         '
         'TabPage10
         '
-        Me.TabPage10.ImageKey = uText
+        Me.TabPage10.ImageKey = ResStrings.uText
         resources.ApplyResources(Me.TabPage10, "TabPage10")
         Me.TabPage10.Name = "TabPage10"
-        Me.TabPage10.ToolTipText = uText
+        Me.TabPage10.ToolTipText = ResStrings.uText
         Me.TabPage10.UseVisualStyleBackColor = True
         '
         'TabPage11
         '
-        Me.TabPage11.ImageKey = uText
+        Me.TabPage11.ImageKey = ResStrings.uText
         resources.ApplyResources(Me.TabPage11, "TabPage11")
         Me.TabPage11.Name = "TabPage11"
-        Me.TabPage11.ToolTipText = uText
+        Me.TabPage11.ToolTipText = ResStrings.uText
         Me.TabPage11.UseVisualStyleBackColor = True
         '
         'TabPage12
         '
-        Me.TabPage12.ImageKey = uText
+        Me.TabPage12.ImageKey = ResStrings.uText
         resources.ApplyResources(Me.TabPage12, "TabPage12")
         Me.TabPage12.Name = "TabPage12"
-        Me.TabPage12.ToolTipText = uText
+        Me.TabPage12.ToolTipText = ResStrings.uText
         Me.TabPage12.UseVisualStyleBackColor = True
         '
         'TabPage13
         '
-        Me.TabPage13.ImageKey = uText
+        Me.TabPage13.ImageKey = ResStrings.uText
         resources.ApplyResources(Me.TabPage13, "TabPage13")
         Me.TabPage13.Name = "TabPage13"
-        Me.TabPage13.ToolTipText = uText
+        Me.TabPage13.ToolTipText = ResStrings.uText
         Me.TabPage13.UseVisualStyleBackColor = True
         '
         'TabPage14
         '
-        Me.TabPage14.ImageKey = uText
+        Me.TabPage14.ImageKey = ResStrings.uText
         resources.ApplyResources(Me.TabPage14, "TabPage14")
         Me.TabPage14.Name = "TabPage14"
-        Me.TabPage14.ToolTipText = uText
+        Me.TabPage14.ToolTipText = ResStrings.uText
         Me.TabPage14.UseVisualStyleBackColor = True
         '
         'TabPage15
         '
-        Me.TabPage15.ImageKey = uText
+        Me.TabPage15.ImageKey = ResStrings.uText
         resources.ApplyResources(Me.TabPage15, "TabPage15")
         Me.TabPage15.Name = "TabPage15"
-        Me.TabPage15.ToolTipText = uText
+        Me.TabPage15.ToolTipText = ResStrings.uText
         Me.TabPage15.UseVisualStyleBackColor = True
         '
         'TabPage16
         '
-        Me.TabPage16.ImageKey = uText
+        Me.TabPage16.ImageKey = ResStrings.uText
         resources.ApplyResources(Me.TabPage16, "TabPage16")
         Me.TabPage16.Name = "TabPage16"
-        Me.TabPage16.ToolTipText = uText
+        Me.TabPage16.ToolTipText = ResStrings.uText
         Me.TabPage16.UseVisualStyleBackColor = True
         '
         'TabPage17
         '
-        Me.TabPage17.ImageKey = uText
+        Me.TabPage17.ImageKey = ResStrings.uText
         resources.ApplyResources(Me.TabPage17, "TabPage17")
         Me.TabPage17.Name = "TabPage17"
-        Me.TabPage17.ToolTipText = uText
+        Me.TabPage17.ToolTipText = ResStrings.uText
         Me.TabPage17.UseVisualStyleBackColor = True
         '
         'TabPage18
         '
-        Me.TabPage18.ImageKey = uText
+        Me.TabPage18.ImageKey = ResStrings.uText
         resources.ApplyResources(Me.TabPage18, "TabPage18")
         Me.TabPage18.Name = "TabPage18"
-        Me.TabPage18.ToolTipText = uText
+        Me.TabPage18.ToolTipText = ResStrings.uText
         Me.TabPage18.UseVisualStyleBackColor = True
         '
         'TabPage19
         '
-        Me.TabPage19.ImageKey = uText
+        Me.TabPage19.ImageKey = ResStrings.uText
         resources.ApplyResources(Me.TabPage19, "TabPage19")
         Me.TabPage19.Name = "TabPage19"
-        Me.TabPage19.ToolTipText = uText
+        Me.TabPage19.ToolTipText = ResStrings.uText
         Me.TabPage19.UseVisualStyleBackColor = True
         '
         'TabPage20
         '
-        Me.TabPage20.ImageKey = uText
+        Me.TabPage20.ImageKey = ResStrings.uText
         resources.ApplyResources(Me.TabPage20, "TabPage20")
         Me.TabPage20.Name = "TabPage20"
-        Me.TabPage20.ToolTipText = uText
+        Me.TabPage20.ToolTipText = ResStrings.uText
         Me.TabPage20.UseVisualStyleBackColor = True
         '
         'TabPage21
         '
-        Me.TabPage21.ImageKey = uText
+        Me.TabPage21.ImageKey = ResStrings.uText
         resources.ApplyResources(Me.TabPage21, "TabPage21")
         Me.TabPage21.Name = "TabPage21"
-        Me.TabPage21.ToolTipText = uText
+        Me.TabPage21.ToolTipText = ResStrings.uText
         Me.TabPage21.UseVisualStyleBackColor = True
         '
         'Label2

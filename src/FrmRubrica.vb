@@ -39,7 +39,7 @@ Public Class FrmRubrica
 
     Private Sub FrmRubrica_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Me.Icon = EvbeTo.ApriDownLoader()
+        Me.Icon = My.Resources.Icona1
 
         'Riempimento delle due griglie
         DGW1.Rows.Add(20)
@@ -141,9 +141,9 @@ Public Class FrmRubrica
 
     Private Sub CaricaElenco(ByVal NomeTabella As String)
 
-        fn = 402
+        CodePosition = 402
 
-        Dim lMDB As String = psAppPath & asmc32.sDB
+        Dim lMDB As String = LogPath & ImportStz
         Dim myDAO As System.Data.OleDb.OleDbDataAdapter = Nothing
         Dim myCon As System.Data.OleDb.OleDbConnection = Nothing
         Dim myDataSet As DataSet = Nothing
@@ -152,7 +152,7 @@ Public Class FrmRubrica
 
         Try
 
-            myCon = New Data.OleDb.OleDbConnection(cnnstr & lMDB)
+            myCon = New Data.OleDb.OleDbConnection(AppProv & lMDB)
             myCon.Open()
             myDAO = New Data.OleDb.OleDbDataAdapter("Select * from " & NomeTabella, myCon)
             myCBld = New System.Data.OleDb.OleDbCommandBuilder(myDAO)
@@ -177,7 +177,7 @@ Public Class FrmRubrica
             RowsCounter = 0
 
             'Carico l'elenco
-            fn = 403
+            CodePosition = 403
 
             ' Rows 1 to 20 fill DGW1 and the rest fill DGW2, the same split SalvaElenco uses to
             ' write them back.
@@ -194,12 +194,12 @@ Public Class FrmRubrica
 
             Next
 
-            fn = 404
+            CodePosition = 404
             DGW1.ResumeLayout()
             DGW2.ResumeLayout()
 
         Catch ex As Exception
-            fn = 406
+            CodePosition = 406
 
         Finally
 
@@ -215,8 +215,8 @@ Public Class FrmRubrica
     End Sub
 
     Private Sub SalvaElenco(ByVal NomeTabella As String)
-        fn = 430
-        Dim lMDB As String = psAppPath & asmc32.sDB
+        CodePosition = 430
+        Dim lMDB As String = LogPath & ImportStz
         Dim myDAO As System.Data.OleDb.OleDbDataAdapter = Nothing
         Dim myCon As System.Data.OleDb.OleDbConnection = Nothing
         Dim myDataSet As DataSet = Nothing
@@ -224,7 +224,7 @@ Public Class FrmRubrica
         Dim myCBld As System.Data.OleDb.OleDbCommandBuilder = Nothing
 
         Try
-            myCon = New Data.OleDb.OleDbConnection(cnnstr & lMDB)
+            myCon = New Data.OleDb.OleDbConnection(AppProv & lMDB)
             myCon.Open()
 
             myDAO = New Data.OleDb.OleDbDataAdapter("Select * from " & NomeTabella, myCon)
@@ -265,7 +265,7 @@ Public Class FrmRubrica
 
         Catch ex As Exception
 
-            fn = 432
+            CodePosition = 432
 
         Finally
 
@@ -330,18 +330,18 @@ Public Class FrmRubrica
         ' Searches need at least two characters and no spaces; the box is reselected so the user
         ' can retype.
         If txtSearch.TextLength < 2 Then
-            frmMessage.pbMessage.Image = SystemIcons.Error.ToBitmap
-            frmMessage.lblMessage.Text = uText
-            frmMessage.ShowDialog()
+            FrmError.PictureBox1.Image = SystemIcons.Error.ToBitmap
+            FrmError.lblErrorText.Text = ResStrings.uText
+            FrmError.ShowDialog()
             txtSearch.Select()
             txtSearch.SelectAll()
             Exit Sub
         End If
 
         If txtSearch.Text.Contains(Chr(32)) Then
-            frmMessage.pbMessage.Image = SystemIcons.Error.ToBitmap
-            frmMessage.lblMessage.Text = ut
-            frmMessage.ShowDialog()
+            FrmError.PictureBox1.Image = SystemIcons.Error.ToBitmap
+            FrmError.lblErrorText.Text = ResStrings.ut
+            FrmError.ShowDialog()
             txtSearch.Select()
             txtSearch.SelectAll()
             Exit Sub
@@ -403,9 +403,9 @@ Public Class FrmRubrica
             SalvaElenco(TabControl1.SelectedTab.Text.Replace(Chr(45), Chr(101)))
         End If
 
-        fn = 442
+        CodePosition = 442
 
-        Dim PathMdb As String = psAppPath & asmc32.sDB
+        Dim PathMdb As String = LogPath & ImportStz
         Dim ConnettoreDB As System.Data.OleDb.OleDbConnection = Nothing
         Dim DataAdapterDB As System.Data.OleDb.OleDbDataAdapter = Nothing
         Dim DataSetDB As DataSet = Nothing
@@ -414,12 +414,12 @@ Public Class FrmRubrica
         Dim SQLCommand As String = Nothing
 
         Try
-            ConnettoreDB = New Data.OleDb.OleDbConnection(cnnstr & PathMdb)
+            ConnettoreDB = New Data.OleDb.OleDbConnection(AppProv & PathMdb)
             ConnettoreDB.Open()
 
             ' TabNames lists pages in tab order, so n is also the tab index used to select the
             ' page later.
-            For n = 0 To TabNames.Length - 1
+            For n As Integer = 0 To TabNames.Length - 1
 
                 SQLCommand = TabNames(n)
                 DataAdapterDB = Nothing
@@ -456,10 +456,10 @@ Public Class FrmRubrica
 
             Next
 
-            Dim stringadelrisultato As String = ut2
+            Dim stringadelrisultato As String = ResStrings.ut2
             ' ut3 is used only when exactly one page matches; any other count, zero included, uses
             ' ut2.
-            If TabIndexSearched.Count = 1 Then stringadelrisultato = ut3
+            If TabIndexSearched.Count = 1 Then stringadelrisultato = ResStrings.ut3
 
             btnSearch.Text = TestoRicerca & Chr(32) & TabIndexSearched.Count & stringadelrisultato
 
@@ -486,7 +486,7 @@ Public Class FrmRubrica
 
         Catch ex As Exception
 
-            fn = 404
+            CodePosition = 404
 
         Finally
             ConnettoreDB.Close()

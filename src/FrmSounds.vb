@@ -4,10 +4,10 @@ Public Class FrmSounds
     ''' Loads the saved settings into the controls. Any PlayMode other than 1 selects optPlay2.
     ''' </summary>
     Private Sub FrmSounds_Load(sender As Object, e As EventArgs) Handles Me.Load
-        c.frmID = 300
-        Me.Icon = AppForms.GetAppIcon
-        Me.chkPlaySound.Checked = Settings.GetInstance.PlaySound
-        Select Case Settings.GetInstance.PlayMode
+        CodePosition = 300
+        Me.Icon = My.Resources.Icona1
+        Me.chkPlaySound.Checked = My.Settings.PlaySound
+        Select Case My.Settings.PlayMode
             Case 1
                 Me.optPlay1.Checked = True
             Case Else
@@ -16,7 +16,7 @@ Public Class FrmSounds
 
         ' These names must match the ones btnOk_Click saves. An unknown or empty name falls back
         ' to the first sound.
-        Select Case Settings.GetInstance.SoundFile
+        Select Case My.Settings.SoundFile
             Case "Alarm01.wav"
                 Me.optSnd1.Checked = True
             Case "Alarm02.wav"
@@ -64,7 +64,7 @@ Public Class FrmSounds
     ''' nothing plays, with no message.
     ''' </summary>
     Private Sub btnTestSound_Click(sender As Object, e As EventArgs) Handles btnTestSound.Click
-        c.frmID = 301
+        CodePosition = 301
         Dim sSoundFile As String = String.Empty
         If Me.optSnd1.Checked Then
             If System.IO.File.Exists(Application.StartupPath & "\Alarm01.WAV") = True Then
@@ -92,19 +92,19 @@ Public Class FrmSounds
             Catch ex As Exception
                 ' Playback errors appear in the shared message box, which is disposed once it is
                 ' closed.
-                AppForms.MessageBox.Instance.MessageBox.Image = SystemIcons.Exclamation.ToBitmap
-                AppForms.MessageBox.Instance.tbMessageBox.Text = ex.Message.ToString
-                AppForms.MessageBox.Instance.ShowDialog()
-                AppForms.MessageBox.Instance.Dispose()
+                FrmError.PictureBox1.Image = SystemIcons.Exclamation.ToBitmap
+                FrmError.lblErrorText.Text = ex.Message.ToString
+                FrmError.ShowDialog()
+                FrmError.Dispose()
             End Try
         End If
     End Sub
 
     Private Sub btnHelp_Click(sender As Object, e As EventArgs) Handles btnHelp.Click
-        c.frmID = 306
+        CodePosition = 306
         ' Lang must have at least two characters, or Substring throws. Languages other than it and
         ' fr open the English help.
-        Dim LangValue As String = Settings.GetInstance.Lang.Substring(0, 2)
+        Dim LangValue As String = My.Settings.Lang.Substring(0, 2)
         If LangValue = "it" Then
             Help.ShowHelp(Me, Application.StartupPath & "\guida\it\Help.chm", HelpNavigator.Topic, "FrmHelp.htm")
         ElseIf LangValue = "fr" Then
@@ -115,28 +115,28 @@ Public Class FrmSounds
     End Sub
 
     Private Sub btnOk_Click(sender As Object, e As EventArgs) Handles btnOk.Click
-        c.frmID = 302
+        CodePosition = 302
         ' Salva le impostazioni suono
-        Settings.GetInstance.PlaySound = Me.chkPlaySound.Checked
+        My.Settings.PlaySound = Me.chkPlaySound.Checked
         ' Stores 1 for optPlay1 and 2 otherwise, matching the check in FrmSounds_Load.
         Dim bChkPlayMode As Boolean = Me.optPlay1.Checked
         If bChkPlayMode = True Then
-            Settings.GetInstance.PlayMode = 1
+            My.Settings.PlayMode = 1
         Else
-            Settings.GetInstance.PlayMode = 2
+            My.Settings.PlayMode = 2
         End If
 
         If Me.optSnd1.Checked Then
-            Settings.GetInstance.SoundFile = "Alarm01.wav"
+            My.Settings.SoundFile = "Alarm01.wav"
         ElseIf Me.optSnd2.Checked Then
-            Settings.GetInstance.SoundFile = "Alarm02.wav"
+            My.Settings.SoundFile = "Alarm02.wav"
         ElseIf Me.OptSnd3.Checked Then
-            Settings.GetInstance.SoundFile = "Alarm03.wav"
+            My.Settings.SoundFile = "Alarm03.wav"
         Else
-            Settings.GetInstance.SoundFile = "Alarm04.wav"
+            My.Settings.SoundFile = "Alarm04.wav"
         End If
         ' Only OK saves. Cancel closes without touching the settings.
-        Settings.GetInstance.Save()
+        My.Settings.Save()
         Me.Close()
     End Sub
 

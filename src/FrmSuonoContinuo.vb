@@ -4,10 +4,10 @@ Public Class frmSuonoContinuo
     ''' <summary>
     ''' The file name is read when the form is created, so later changes need a new form.
     ''' </summary>
-    Dim player As New SoundPlayer(Application.StartupPath & "\wav\" & Settings.GetInstance.SoundFile)
+    Dim player As New SoundPlayer(Application.StartupPath & "\wav\" & My.Settings.SoundFile)
 
     Private Sub frmSuonoContinuo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        c.frmID = 321
+        CodePosition = 321
         Me.Visible = False
         suonando = True
         player.PlayLooping()
@@ -17,7 +17,7 @@ Public Class frmSuonoContinuo
     ''' Stops the loop started in Load.
     ''' </summary>
     Private Sub frmSuonoContinuo_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
-        c.frmID = 320
+        CodePosition = 320
         player.Stop()
         player.Dispose()
         suonando = False

@@ -54,7 +54,7 @@ Public Class frmInfo
         End If
 
         ' The first line is the path text itself, not the contents of credits.txt.
-        Arq = modGen.Folder.Main & "\Temp\credits.txt"
+        Arq = LogPath & "\Temp\credits.txt"
         Arq += vbNewLine & "OS: " & My.Computer.Info.OSFullName & tamos & vbNewLine
         Arq += "OS ver: " & My.Computer.Info.OSVersion & vbNewLine & "Culture: " & System.Globalization.CultureInfo.CurrentCulture.Name & vbNewLine
         Arq += "Local language: " & System.Globalization.CultureInfo.CurrentCulture.ThreeLetterWindowsLanguageName & vbNewLine
@@ -66,11 +66,11 @@ Public Class frmInfo
         Arq += "CI: " & System.Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName & vbNewLine
         Arq += "Date Short format: " & My.Settings.FormatoDate & vbNewLine
 
-        frmABMnsjs.PictureBox1.Image = SystemIcons.Information.ToBitmap
-        frmABMnsjs.tBoxMnsj.Text = Arq
+        FrmError.PictureBox1.Image = SystemIcons.Information.ToBitmap
+        FrmError.lblErrorText.Text = Arq
 
         ' .. Mostrar información de traza.
-        frmABMnsjs.Show()
+        FrmError.Show()
     End Sub
 
     ''' <summary>
@@ -109,7 +109,7 @@ Public Class frmInfo
 
     Private Sub btnFolders_Click(sender As Object,
                                  e As System.EventArgs) Handles btnFolders.Click
-        Process.Start("explorer.exe", modGen.Folder.Main)
+        Process.Start("explorer.exe", LogPath)
         Close()
     End Sub
 
