@@ -122,13 +122,9 @@ Public Class FrmListO
 
                 'FORMATO DATAIME 2017-02-23---> 'MM/dd/yyyy HH:mm:ss'--------------------------
                 Dim inizio, fine, chiaveData As String
-                ' Hidden key for column 4, built from the start time plus ":" and its
-                ' milliseconds. For example, with FormatoDate = "MM/dd/yyyy HH:mm", a start at
-                ' 10:15:42.123 gives "02/23/2017 10:15:123".
-                chiaveData = CDate(dr.ItemArray(0)).ToString(gbl_DateFormat, _
-                                                        System.Globalization.CultureInfo.InvariantCulture) _
-                        & ":" _
-                        & CDate(dr.ItemArray(0)).ToString("fff", System.Globalization.CultureInfo.CurrentCulture)
+                ' Hidden key for column 4: the start time in the round-trip format, which CDate
+                ' reads back in any culture.
+                chiaveData = CDate(dr.ItemArray(0)).ToString("o", System.Globalization.CultureInfo.InvariantCulture)
 
                 inizio = CDate(dr.ItemArray(0)).ToString(gbl_DateFormat, _
                                                 System.Globalization.CultureInfo.InvariantCulture) _

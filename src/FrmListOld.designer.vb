@@ -176,7 +176,6 @@ Partial Class FrmListO
         Me.DateTimePicker1.CalendarTitleBackColor = System.Drawing.Color.SteelBlue
         Me.DateTimePicker1.CalendarTrailingForeColor = System.Drawing.Color.SlateGray
         Me.DateTimePicker1.Format = System.Windows.Forms.DateTimePickerFormat.Custom
-        Me.DateTimePicker1.MaxDate = New Date(2020, 12, 31, 0, 0, 0, 0)
         Me.DateTimePicker1.MinDate = New Date(2013, 1, 1, 0, 0, 0, 0)
         Me.DateTimePicker1.Name = "DateTimePicker1"
         '

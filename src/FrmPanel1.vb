@@ -861,6 +861,8 @@ Partial Public Class FrmPanel1
                 DR_Riga_Panel.Item(6) = CInt(Me.txtTesto.TextAlign)
                 DR_Riga_Panel.Item(7) = Me.txtTesto.Text
                 DR_Riga_Panel.Item(8) = 2
+                DR_Riga_Panel.Item(9) = Me.txtTesto.Font.Size
+                DR_Riga_Panel.Item(10) = Me.txtTesto.Font.Style
                 UCM_DataTable.Rows.Add(DR_Riga_Panel)
                 UCM_DataAdapter.Update(UCM_DS, String_Table)
             End If

@@ -69,6 +69,7 @@ Partial Class FrmRubrica
         'TabControl1
         '
         resources.ApplyResources(Me.TabControl1, "TabControl1")
+        Me.TabControl1.ImageList = New System.Windows.Forms.ImageList()
         Me.TabControl1.Controls.Add(Me.TabPage1)
         Me.TabControl1.Controls.Add(Me.TabPage2)
         Me.TabControl1.Controls.Add(Me.TabPage3)

@@ -54,11 +54,13 @@ Public Module Globals
     Public NotInheritable Class MyInfo
 
         ''' <summary>
-        ''' The handle of the program's active form, IntPtr.Zero when none.
+        ''' The handle of the program's active form, IntPtr.Zero when none. With no window manager
+        ''' (Xvfb) no form is marked active, and the form that holds the keyboard focus stands for it.
         ''' </summary>
         Public Shared ReadOnly Property Handle As IntPtr
             Get
                 Dim f As Form = Form.ActiveForm
+                If f Is Nothing Then f = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.ContainsFocus)
                 If f Is Nothing Then Return IntPtr.Zero
                 Return f.Handle
             End Get
