@@ -329,7 +329,7 @@ Public Class FrmListO
             DGPageCounter += 1
 
 
-            If DGPageCounter < Pagine Then
+            If CurrentRow < Me.DataGrid1.Rows.Count Then
                 e.HasMorePages = True
                 topMargin = e.MarginBounds.Top
             Else
