@@ -38,6 +38,10 @@ Public Class FrmMain
 
         CheckKeys1.Stop()
 
+        ' Mono's NotifyIcon(container) does not join the container, so the form's Dispose misses
+        ' it and its finalizer hangs or crashes the end of the process: it is disposed here.
+        NotifyIcon1.Dispose()
+
         'Loop attraverso le forms open 
         For i = My.Application.OpenForms.Count - 1 To 0 Step -1
             If Not My.Application.OpenForms.Item(i) Is Me Then
