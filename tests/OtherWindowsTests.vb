@@ -18,13 +18,6 @@ Public Class OtherWindowsTests
     Private Shared Sub Fresh()
         If Main IsNot Nothing Then ExitProgram()
         Program.Start()
-        ' Mono's WindowsFormsSynchronizationContext posts through one static control made on the
-        ' first UI thread, so a BackgroundWorker of a later start never completes: it is remade here.
-        Ui(Sub()
-               Dim c As New Control()
-               c.CreateControl()
-               GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, c)
-           End Sub)
     End Sub
 
     Private Shared Sub ExitProgram()

@@ -37,6 +37,15 @@ Friend Module Program
         UiThread.Start()
         WaitFor(Function() Failure IsNot Nothing OrElse Not UiThread.IsAlive OrElse (Main IsNot Nothing AndAlso Main.IsHandleCreated))
         If Failure IsNot Nothing Then Throw New Exception("start failed", Failure)
+        ' Mono's WindowsFormsSynchronizationContext posts through one static control made on the
+        ' first UI thread, so a BackgroundWorker of a later start never completes: it is remade here.
+        If UiThread.IsAlive Then
+            Ui(Sub()
+                   Dim c As New Control()
+                   c.CreateControl()
+                   GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, c)
+               End Sub)
+        End If
     End Sub
 
     ''' <summary>Ends the program, if it runs, through its Exit menu item.</summary>
