@@ -106,9 +106,9 @@ Public Class FrmFont
 
         ' Style.ToString lists the set flags by name, e.g. "Bold, Italic", so each Contains tests
         ' one flag.
-        If txtBox.Font.Style.ToString.Contains("Underline") Then Label1.Visible = True
+        If txtBox.Font.Style.ToString.Contains("Bold") Then Label1.Visible = True
         If txtBox.Font.Style.ToString.Contains("Italic") Then Label2.Visible = True
-        If txtBox.Font.Style.ToString.Contains("Bold") Then Label3.Visible = True
+        If txtBox.Font.Style.ToString.Contains("Underline") Then Label3.Visible = True
 
         ' Case Else covers Right, the only remaining HorizontalAlignment.
         Select Case txtBox.TextAlign
@@ -379,6 +379,9 @@ Public Class FrmFont
     ''' </summary>
     Private Sub btnDefault_Click(sender As System.Object, e As System.EventArgs) Handles btnDefault.Click
         CodePosition = 156
+        Label1.Visible = False
+        Label2.Visible = False
+        Label3.Visible = False
         Label4.Visible = False
         Label5.Visible = True
         Label6.Visible = False

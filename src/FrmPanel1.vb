@@ -520,18 +520,21 @@ Partial Public Class FrmPanel1
         End If
         ' A note dragged within 20 px of the left edge or more than 20 px past the right edge of
         ' the screen is closed, which goes through FormClosing and saves or archives it.
+        ' Each close here is posted, so that it runs after the move that raised this event: Mono
+        ' ends the program when a form is closed inside its own move.
         If Me.Left < 20 OrElse Me.Right > Screen1Primary + 20 Then
-            Me.Close()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
             Exit Sub
         End If
         '
         If Me.Bottom > Screen.PrimaryScreen.Bounds.Height + 20 Then
             If Me.txtTesto.Text.Trim.Length > 0 Then
                 If My.Settings.ShowDelete Then
+                    _MovingControl = False
                     FrmDelete.ShowDialog()
                     If FrmDelete.DialogResult = Windows.Forms.DialogResult.Yes Then
                         _ForceClose = True
-                        Me.Close()
+                        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                         Exit Sub
                     Else
                         ' On refusal the note is lifted 200 px back onto the screen and the drag
@@ -542,11 +545,11 @@ Partial Public Class FrmPanel1
                     End If
                 Else
                     _ForceClose = True
-                    Me.Close()
+                    Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                     Exit Sub
                 End If
             Else
-                Me.Close()
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
             End If
         End If
         ' At least 25 px of the note stays on screen at the top: with height 175, Top cannot go

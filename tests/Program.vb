@@ -25,6 +25,16 @@ Friend Module Program
         Failure = Nothing
         UiThread = New Thread(Sub()
                                   Try
+                                      ' Mono's WindowsFormsSynchronizationContext posts through one
+                                      ' static control, made on the first UI thread: a program
+                                      ' started again on a new thread gets one of its own, or its
+                                      ' BackgroundWorkers never complete.
+                                      Dim post As Reflection.FieldInfo = GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+                                      If post IsNot Nothing Then
+                                          Dim c As New Control()
+                                          c.CreateControl()
+                                          post.SetValue(Nothing, c)
+                                      End If
                                       Dim app As New My.MyApplication()
                                       app.Run(New String() {})
                                   Catch ex As Exception
