@@ -3,6 +3,7 @@
 ''' program has the focus; CheckKeys reads the modifiers from the X keyboard state.
 ''' </summary>
 Public Class KeyboardTests
+    Inherits ProgramTest
 
     Private Shared Sub Press(ByVal keys As String)
         Dim args As String = ""

@@ -8,6 +8,7 @@ Imports Mono.Data.Sqlite
 ''' FrmDelete and the calendar's new note.
 ''' </summary>
 Public Class NoteTests
+    Inherits ProgramTest
 
     Private Shared ReadOnly S As Global.AlarmStickies2.My.MySettings = Global.AlarmStickies2.My.MySettings.Default
 

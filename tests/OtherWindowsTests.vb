@@ -8,6 +8,7 @@ Imports Mono.Data.Sqlite
 ''' Each test starts the program afresh and leaves it closed, with the settings as it found them.
 ''' </summary>
 Public Class OtherWindowsTests
+    Inherits ProgramTest
 
     Private Shared ReadOnly Property Cfg As Global.AlarmStickies2.My.MySettings
         Get

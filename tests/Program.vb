@@ -21,7 +21,11 @@ Friend Module Program
 
     ''' <summary>Starts the program unless it runs already, on a fresh LogPath or on a prepared one.</summary>
     Friend Sub Start(Optional ByVal preparedLogPath As String = Nothing)
-        If UiThread IsNot Nothing AndAlso UiThread.IsAlive Then Exit Sub
+        If UiThread IsNot Nothing AndAlso UiThread.IsAlive Then
+            If Main IsNot Nothing AndAlso Not Main.IsDisposed Then Exit Sub
+            ' A program still closing is waited for before the next one starts.
+            Ended(30)
+        End If
         Globals.LogPath = If(preparedLogPath, Path.Combine(Path.GetTempPath(), "as2-" & Guid.NewGuid().ToString("N")))
         Failure = Nothing
         UiThread = New Thread(Sub()
@@ -52,8 +56,8 @@ Friend Module Program
     ''' <summary>Ends the program, if it runs, through its Exit menu item.</summary>
     Friend Sub Quit()
         If UiThread Is Nothing OrElse Not UiThread.IsAlive Then Exit Sub
-        Post(Sub() Main.EsciToolStripMenuItem.PerformClick())
-        Ended()
+        If Main IsNot Nothing AndAlso Not Main.IsDisposed Then Post(Sub() Main.EsciToolStripMenuItem.PerformClick())
+        Ended(30)
     End Sub
 
     ''' <summary>Waits until the program's UI thread has ended.</summary>

@@ -3,6 +3,7 @@
 ''' when they are greyed.
 ''' </summary>
 Public Class ResourceTests
+    Inherits ProgramTest
 
     ''' <summary>Exits through the menu, then starts again with the settings read back from disk.</summary>
     Private Shared Sub Restart()

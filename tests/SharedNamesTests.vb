@@ -3,6 +3,7 @@
 ''' message form.
 ''' </summary>
 Public Class SharedNamesTests
+    Inherits ProgramTest
 
     <Fact>
     Public Sub AMissingProgramFileIsNamedInFrmErrorAndTheProgramCloses()

@@ -10,7 +10,7 @@ cp -r ../src/bin/Debug/net48/. bin/Debug/net48/
 home=$(mktemp -d)
 out=$(mktemp)
 set +e
-HOME=$home MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" mono bin/Debug/net48/xunit.console.exe bin/Debug/net48/AlarmStickies2.Tests.dll -noshadow -parallel none | tee "$out"
+HOME=$home MONO_IOMAP=all timeout 1800 xvfb-run -a -s "-screen 0 1280x1024x24" mono bin/Debug/net48/xunit.console.exe bin/Debug/net48/AlarmStickies2.Tests.dll -noshadow -parallel none | tee "$out"
 rc=${PIPESTATUS[0]}
 set -e
 # The plain closing line: N passed, N failed.
