@@ -7,7 +7,7 @@ Public Class FrmCalendar
         CodePosition = 110
         Try
             Me.Icon = My.Resources.Icona1
-            Dim lang As String = My.Settings.Lang
+            Dim lang As String = My.Settings.Lang.ToUpperInvariant()
             Dim CultureInfo As String
             ' Any other language code falls back to Spanish.
             If lang = "CA" Then
