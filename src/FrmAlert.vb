@@ -45,7 +45,7 @@ Public Class FrmAlert
         Me.SetValues()
         ' This parses the text that SetValues copied from the note's date label. It sets the
         ' calendar's month and selected day to match.
-        Dim D As Date = CDate(Me.cmbData.Text)
+        Dim D As Date = Date.ParseExact(Me.cmbData.Text, If(My.Settings.FormatoDate = "", "G", My.Settings.FormatoDate), System.Globalization.CultureInfo.InvariantCulture)
         Me.MonthCalendar1.ActiveMonth.Month = D.Month
         Me.MonthCalendar1.ActiveMonth.Year = D.Year
         Me.MonthCalendar1.SelectDate(D)
@@ -251,7 +251,7 @@ Public Class FrmAlert
             Me.txtMinuti.Text = "0"
         End If
 
-        Giorno = CDate(Me.cmbData.Text)
+        Giorno = Date.ParseExact(Me.cmbData.Text, If(My.Settings.FormatoDate = "", "G", My.Settings.FormatoDate), System.Globalization.CultureInfo.InvariantCulture)
 
         ' The typed text is converted to Integer. Seconds are always 0.
         Dim dataora As Date = New Date(Giorno.Year, Giorno.Month, Giorno.Day, Me.txtOre.Text, Me.txtMinuti.Text, 0, 0, DateTimeKind.Local)
@@ -423,7 +423,7 @@ Public Class FrmAlert
     Private Sub MonthCalendar1_DayClick(ByVal sender As Object, ByVal e As Pabo.Calendar.DayClickEventArgs) Handles MonthCalendar1.DayClick
         Dim D As Date = CDate(e.Date)
         ' This is written with the note's date format and the invariant culture, and OK parses it
-        ' back with CDate.
+        ' back with the same format.
         Me.cmbData.Text = D.ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture)
         Me.MonthCalendar1.Visible = False
         Me.txtOre.Select()

@@ -347,6 +347,21 @@ Public Class NoteTests
         Assert.True(WaitFor(Function() Math.Abs((Alarm(n) - Now).TotalSeconds) < 61 AndAlso Alarm(n).Second = 0))
     End Sub
 
+    <Fact>
+    Public Sub AlarmWindowReadsTheNotesDateInTheChosenFormat()
+        Dim format As String = S.FormatoDate
+        S.FormatoDate = "dd/MM/yyyy H.mm"
+        Try
+            Fresh()
+            Dim n As FrmPanel1 = NewNote()
+            Key(n, Keys.F8)
+            Dim a As FrmAlert = Open(Of FrmAlert)()
+            Assert.Equal(Alarm(n).Date, Ui(Function() a.MonthCalendar1.SelectedDates(0).Date))
+        Finally
+            S.FormatoDate = format
+        End Try
+    End Sub
+
 #End Region
 
 #Region " FrmFont "
