@@ -16,10 +16,7 @@ Public Class NoteTests
 
     ''' <summary>Starts the program afresh, closing a running one through its Exit item.</summary>
     Private Shared Sub Fresh()
-        If Main IsNot Nothing Then
-            Ui(Sub() Main.EsciToolStripMenuItem.PerformClick())
-            Program.Ended()
-        End If
+        Program.Quit()
         Program.Start()
         ' LaunchPostiIt drops a new note within one second of FrmMain's construction.
         Thread.Sleep(1100)

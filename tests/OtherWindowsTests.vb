@@ -17,7 +17,7 @@ Public Class OtherWindowsTests
     End Property
 
     Private Shared Sub Fresh()
-        If Main IsNot Nothing Then ExitProgram()
+        Program.Quit()
         Program.Start()
     End Sub
 
