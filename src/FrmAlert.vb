@@ -25,7 +25,7 @@ Public Class FrmAlert
         CodePosition = 101
 
         ' Only "IT" and "ES" have their own calendar culture. Any other language code gets en-US.
-        Select Case My.Settings.Lang
+        Select Case My.Settings.Lang.ToUpperInvariant()
             Case "IT"
                 Me.MonthCalendar1.Culture = New System.Globalization.CultureInfo("it-IT")
             Case "ES"

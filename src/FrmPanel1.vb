@@ -538,8 +538,9 @@ Partial Public Class FrmPanel1
                         Exit Sub
                     Else
                         ' On refusal the note is lifted 200 px back onto the screen and the drag
-                        ' is ended, since the dialog interrupted it.
-                        Me.Top = Me.Top - 200
+                        ' is ended, since the dialog interrupted it; the lift is posted, as Mono
+                        ' applies the drag's own position after this handler.
+                        Me.BeginInvoke(New MethodInvoker(Sub() Me.Top = Me.Top - 200))
                         _MovingControl = False
                         Exit Sub
                     End If
@@ -858,7 +859,7 @@ Partial Public Class FrmPanel1
                 DR_Riga_Panel.Item(4) = Me.BackColor.ToArgb
                 Dim _TypeConverter As System.ComponentModel.TypeConverter = System.ComponentModel.TypeDescriptor.GetConverter(GetType(Font))
                 Dim _FontString As String = _TypeConverter.ConvertToString(My.Settings.P_Font)
-                DR_Riga_Panel.Item(5) = _FontString.Trim
+                DR_Riga_Panel.Item(5) = Me.txtTesto.Font.FontFamily.Name.Trim
                 _TypeConverter = Nothing
                 _FontString = Nothing
                 DR_Riga_Panel.Item(6) = CInt(Me.txtTesto.TextAlign)

@@ -180,7 +180,8 @@ Public Class NoteTests
            End Sub)
         Key(later, Keys.F12)
         Assert.False(Ui(Function() later.Visible))
-        Assert.Equal(2, Sql(Dbname, "select Stato from Post where TESTO = 'later'").Single()(0))
+        ' Closed before its first save, it is written as a new row, with the family name as every save writes it.
+        Assert.Equal(New Object() {2, Ui(Function() later.txtTesto.Font.FontFamily.Name)}, Sql(Dbname, "select Stato, Carattere from Post where TESTO = 'later'").Single())
         Dim past As FrmPanel1 = NewNote()
         Ui(Sub() past.txtTesto.Text = "past")
         Key(past, Keys.F12)
@@ -189,12 +190,17 @@ Public Class NoteTests
     End Sub
 
     <Fact>
-    Public Sub DraggingOffTheBottomAsksAndDeletesOnYes()
+    Public Sub DraggingOffTheBottomAsksOnceLiftsTheNoteOnNoAndDeletesOnYes()
         Fresh()
         Dim n As FrmPanel1 = NewNote()
         Ui(Sub() n.txtTesto.Text = "drop")
         Assert.True(WaitFor(Function() Sql(Dbname, "select * from Post").Count = 1))
         Dim d As FrmDelete = Modal(Of FrmDelete)(Sub() Drag(n, 0, Screen.PrimaryScreen.Bounds.Height - n.Top))
+        Answer(d, Sub() d.btnCancella.PerformClick())
+        Thread.Sleep(1000)
+        Assert.False(Ui(Function() d.Visible))
+        Assert.True(Ui(Function() n.Visible AndAlso n.Bottom <= Screen.PrimaryScreen.Bounds.Height + 20))
+        d = Modal(Of FrmDelete)(Sub() Drag(n, 0, Screen.PrimaryScreen.Bounds.Height - n.Top))
         Ui(Sub() d.CheckBox1.Checked = True)
         Assert.False(S.ShowDelete)
         Ui(Sub() d.btnConferma.PerformClick())
