@@ -9,8 +9,12 @@ Public Class FrmCalendar
             Me.Icon = My.Resources.Icona1
             Dim lang As String = My.Settings.Lang.ToUpperInvariant()
             Dim CultureInfo As String
-            ' Any other language code falls back to Spanish.
-            If lang = "CA" Then
+            ' The program's languages get their own calendar; any other code falls back to Spanish.
+            If lang = "EN" Then
+                CultureInfo = "en-US"
+            ElseIf lang = "IT" Then
+                CultureInfo = "it-IT"
+            ElseIf lang = "CA" Then
                 CultureInfo = "ca-ES"
             ElseIf lang = "FR" Then
                 CultureInfo = "fr-FR"

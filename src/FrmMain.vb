@@ -73,7 +73,7 @@ Public Class FrmMain
                 FrmError.PictureBox1.Image = SystemIcons.Error.ToBitmap()
                 FrmError.lblErrorText.Text = ResStrings.Alert01 & ResStrings.LogPath
                 FrmError.ShowDialog()
-                Me.Close()
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                 Exit Sub
             End If
 
@@ -81,7 +81,7 @@ Public Class FrmMain
             FrmError.PictureBox1.Image = SystemIcons.Error.ToBitmap()
             FrmError.lblErrorText.Text = ex.Message.ToString & ResStrings.AlertError & ResStrings.LogPath
             FrmError.ShowDialog()
-            Me.Close()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
             Exit Sub
         End Try
 
@@ -103,7 +103,7 @@ Public Class FrmMain
 
         'Check Permissions
         If CheckFiles() = False Then
-            Me.Close()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
             Exit Sub
         End If
 

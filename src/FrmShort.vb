@@ -5,6 +5,9 @@
 ''' </summary>
 Public Class FrmShort
 
+    ' A combination is saved and its main key not yet released.
+    Private Captured As Boolean
+
     Private Shared ReadOnly KeyNames() As String = {"KeyLancia", "KeyShowActive", "KeyShowOld", "KeyShowShortCuts", "KeyCalendar", "KeyDayPlus", "KeyDayMinus", "KeyHourPlus", "KeyHourMinus", "Key10MinutPlus", "Key10MinutMinus", "KeyMinutPlus", "KeyMinutMinus", "KeyAlertCustom", "KeyDefault", "KeySetFont", "KeySetColor", "KeyClose"}
 
     Private Sub FrmShort_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -23,7 +26,8 @@ Public Class FrmShort
 
     ''' <summary>
     ''' Runs after CheckKeys has formatted the combination into UwrongKey. Shift, Control and Alt
-    ''' alone wait for the main key.
+    ''' alone wait for the main key, and so does a combination that FrmMain's key handlers ignore.
+    ''' The capture ends on the main key's release, so that FrmMain does not run the saved key.
     ''' </summary>
     Private Sub FrmShort_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If Not EditingShortcut Then Exit Sub
@@ -31,14 +35,25 @@ Public Class FrmShort
             Case Keys.ShiftKey, Keys.ControlKey, Keys.Menu
                 Exit Sub
         End Select
+        e.Handled = True
+        e.SuppressKeyPress = True
+        If UwrongKey = ResStrings.Letter05 OrElse UwrongKey = ResStrings.Letter11 OrElse e.KeyData.ToString.Length = 1 Then Exit Sub
         Dim item As ListViewItem = ListView1.SelectedItems(0)
         My.Settings(item.Name) = UwrongKey
         My.Settings.Save()
         item.SubItems(1).Text = UwrongKey
-        item.Selected = False
+        Captured = True
+    End Sub
+
+    Private Sub FrmShort_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
+        If Not Captured Then Exit Sub
+        Select Case e.KeyCode
+            Case Keys.ShiftKey, Keys.ControlKey, Keys.Menu
+                Exit Sub
+        End Select
+        Captured = False
+        ListView1.SelectedItems(0).Selected = False
         EditingShortcut = False
-        e.Handled = True
-        e.SuppressKeyPress = True
     End Sub
 
     Private Sub chkEnabled_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkEnabled.CheckedChanged

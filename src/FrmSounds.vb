@@ -67,20 +67,20 @@ Public Class FrmSounds
         CodePosition = 301
         Dim sSoundFile As String = String.Empty
         If Me.optSnd1.Checked Then
-            If System.IO.File.Exists(Application.StartupPath & "\Alarm01.WAV") = True Then
-                sSoundFile = Application.StartupPath & "\Alarm01.WAV"
+            If System.IO.File.Exists(Application.StartupPath & "\Alarm01.wav") = True Then
+                sSoundFile = Application.StartupPath & "\Alarm01.wav"
             End If
         ElseIf Me.optSnd2.Checked Then
-            If System.IO.File.Exists(Application.StartupPath & "\Alarm02.WAV") = True Then
-                sSoundFile = Application.StartupPath & "\Alarm02.WAV"
+            If System.IO.File.Exists(Application.StartupPath & "\Alarm02.wav") = True Then
+                sSoundFile = Application.StartupPath & "\Alarm02.wav"
             End If
         ElseIf Me.OptSnd3.Checked Then
-            If System.IO.File.Exists(Application.StartupPath & "\Alarm03.WAV") = True Then
-                sSoundFile = Application.StartupPath & "\Alarm03.WAV"
+            If System.IO.File.Exists(Application.StartupPath & "\Alarm03.wav") = True Then
+                sSoundFile = Application.StartupPath & "\Alarm03.wav"
             End If
         Else
-            If System.IO.File.Exists(Application.StartupPath & "\Alarm04.WAV") = True Then
-                sSoundFile = Application.StartupPath & "\Alarm04.WAV"
+            If System.IO.File.Exists(Application.StartupPath & "\Alarm04.wav") = True Then
+                sSoundFile = Application.StartupPath & "\Alarm04.wav"
             End If
         End If
 

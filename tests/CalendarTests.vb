@@ -37,6 +37,7 @@ Public Class CalendarTests
     Public Sub TheWindowShowsLastThisAndNextMonthAndTheSliderMovesThemTogether()
         Program.Start()
         Dim f As FrmCalendar = Window()
+        Assert.Equal("en-US", Ui(Function() f.MonthCalendar2.Culture.Name))
         For shift As Integer = 0 To 2 Step 2
             Dim months As MonthCalendar() = {f.MonthCalendar1, f.MonthCalendar2, f.MonthCalendar3}
             For i As Integer = 0 To 2
@@ -78,11 +79,17 @@ Public Class CalendarTests
         AddNote(Dbname, alarm.AddDays(-1), alarm, "then", 2)
         Program.Start(LogPath)
         Assert.True(WaitFor(Function() Ui(Function() My.MyProject.Forms.FrmPanel1.Visible)))
-        Ui(Sub()
-               My.MyProject.Forms.FrmAlert.DefineParent(My.MyProject.Forms.FrmPanel1)
-               My.MyProject.Forms.FrmAlert.Show()
-           End Sub)
+        My.Settings.Lang = "it"
+        Try
+            Ui(Sub()
+                   My.MyProject.Forms.FrmAlert.DefineParent(My.MyProject.Forms.FrmPanel1)
+                   My.MyProject.Forms.FrmAlert.Show()
+               End Sub)
+        Finally
+            My.Settings.Lang = "en"
+        End Try
         Dim a As FrmAlert = Shown(Of FrmAlert)()
+        Assert.Equal("it-IT", Ui(Function() a.MonthCalendar1.Culture.Name))
         Ui(Sub() Raise(a.cmbData, "OnDropDown", EventArgs.Empty))
         Assert.True(Ui(Function() a.MonthCalendar1.Visible))
         Assert.Equal(alarm.Date, Ui(Function() Inner(a.MonthCalendar1).SelectionStart))

@@ -158,16 +158,25 @@ Public Class OtherWindowsTests
             For Each r In rows
                 Assert.Equal(CStr(Cfg(r.Item1)), r.Item2)
             Next
-            Dim row As ListViewItem = Ui(Function() panel.ListView1.Items("KeySetColor"))
+            Dim row As ListViewItem = Ui(Function() panel.ListView1.Items("KeyCalendar"))
             Dim place As Point = Ui(Function() panel.ListView1.PointToScreen(New Point(row.Bounds.X + 20, row.Bounds.Y + row.Bounds.Height \ 2)))
             Shell("xdotool mousemove " & place.X & " " & place.Y & " click 1")
             Assert.True(WaitFor(Function() EditingShortcut))
-            Press("ctrl", "k")
+            ' What FrmMain ignores is refused, and the row waits on.
+            Press("ctrl+alt", "x")
+            Shell("xdotool key q")
+            Thread.Sleep(500)
+            Assert.True(EditingShortcut)
+            Assert.Equal("F2", Ui(Function() row.SubItems(1).Text))
+            ' The key saved is not also run: F9 saved for the calendar does not open it.
+            Shell("xdotool key F9")
             Assert.True(WaitFor(Function() Not EditingShortcut))
-            Assert.Equal("<Ctrl> K", Ui(Function() row.SubItems(1).Text))
+            Assert.Equal("F9", Ui(Function() row.SubItems(1).Text))
+            Thread.Sleep(1000)
+            Assert.Null(Find(Of FrmCalendar)())
             ' Saved: a reload from the file keeps it, and keeps the shortcuts not changed.
             Cfg.Reload()
-            Assert.Equal("<Ctrl> K", Cfg.KeySetColor)
+            Assert.Equal("F9", Cfg.KeyCalendar)
             Assert.Equal("<Ctrl> D", Cfg.KeyDayPlus)
             Dim pixel = Function(i As Icon) i.ToBitmap().GetPixel(8, 8)
             Ui(Sub() panel.chkEnabled.Checked = False)
@@ -176,7 +185,7 @@ Public Class OtherWindowsTests
             Ui(Sub() panel.chkEnabled.Checked = True)
             Assert.Equal(pixel(My.Resources.Icona1), Ui(Function() pixel(Main.NotifyIcon1.Icon)))
         Finally
-            Cfg.KeySetColor = "<Ctrl> C"
+            Cfg.KeyCalendar = "F2"
             Cfg.SCutsEnabled = True
             Cfg.Save()
         End Try
@@ -197,13 +206,23 @@ Public Class OtherWindowsTests
                            Return s
                        End Function
             Dim form As FrmSounds = open()
-            Ui(Sub()
-                   form.chkPlaySound.Checked = True
-                   form.optPlay2.Checked = True
-                   form.OptSnd3.Checked = True
-                   form.btnTestSound.PerformClick()
-                   form.btnOk.PerformClick()
-               End Sub)
+            ' The test play opens the sound file chosen: a pipe in its place lets a writer through.
+            Dim sound As String = Path.Combine(Application.StartupPath, "Alarm03.wav")
+            File.Move(sound, sound & ".away")
+            Try
+                Shell("mkfifo " & sound)
+                Ui(Sub()
+                       form.chkPlaySound.Checked = True
+                       form.optPlay2.Checked = True
+                       form.OptSnd3.Checked = True
+                       form.btnTestSound.PerformClick()
+                   End Sub)
+                Assert.Equal("opened", Shell("timeout 10 sh -c ': > " & sound & "' && echo opened").Trim())
+            Finally
+                File.Delete(sound)
+                File.Move(sound & ".away", sound)
+            End Try
+            Ui(Sub() form.btnOk.PerformClick())
             Assert.Null(Find(Of FrmError)())
             Cfg.Reload()
             Assert.True(Cfg.PlaySound)

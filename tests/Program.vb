@@ -60,9 +60,9 @@ Friend Module Program
         Ended(30)
     End Sub
 
-    ''' <summary>Waits until the program's UI thread has ended.</summary>
+    ''' <summary>Waits until the program's UI thread has ended, True when it ended with no exception.</summary>
     Friend Function Ended(Optional ByVal seconds As Integer = 10) As Boolean
-        Return UiThread.Join(seconds * 1000)
+        Return UiThread.Join(seconds * 1000) AndAlso Failure Is Nothing
     End Function
 
     ''' <summary>Runs f on the UI thread and returns its result.</summary>

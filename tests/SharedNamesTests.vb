@@ -21,12 +21,6 @@ Public Class SharedNamesTests
             Assert.True(Program.Ended())
         Finally
             File.Move(required & ".away", required)
-            ' Mono keeps a form closed during its Load, disposed, in OpenForms; the later runs in
-            ' this process would meet it there.
-            Dim remove As Reflection.MethodInfo = GetType(FormCollection).GetMethod("Remove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(o) o.IsDisposed).ToList()
-                remove.Invoke(Application.OpenForms, New Object() {f})
-            Next
         End Try
     End Sub
 
