@@ -181,14 +181,21 @@ Public Class FrmRubrica
 
             ' Rows 1 to 20 fill DGW1 and the rest fill DGW2, the same split SalvaElenco uses to
             ' write them back.
+            ' Each row is built with its values before it is added: Mono's Rows.Add(values) adds it
+            ' empty first, and CellEnter would start an edit that writes the empty first row back.
+            Dim Riga As DataGridViewRow
             For Each myDataRow In myDataTable.Rows
                 RowsCounter += 1
                 Select Case RowsCounter
 
                     Case 1 To 20
-                        DGW1.Rows.Add(myDataRow.ItemArray(2).ToString.Replace(Chr(13), vbNullChar).Trim, myDataRow.ItemArray(3).ToString.Replace(Chr(13), vbNullChar).Trim)
+                        Riga = New DataGridViewRow
+                        Riga.CreateCells(DGW1, myDataRow.ItemArray(2).ToString.Replace(Chr(13), vbNullChar).Trim, myDataRow.ItemArray(3).ToString.Replace(Chr(13), vbNullChar).Trim)
+                        DGW1.Rows.Add(Riga)
                     Case Else
-                        DGW2.Rows.Add(myDataRow.ItemArray(2).ToString.Replace(Chr(13), vbNullChar).Trim, myDataRow.ItemArray(3).ToString.Replace(Chr(13), vbNullChar).Trim)
+                        Riga = New DataGridViewRow
+                        Riga.CreateCells(DGW2, myDataRow.ItemArray(2).ToString.Replace(Chr(13), vbNullChar).Trim, myDataRow.ItemArray(3).ToString.Replace(Chr(13), vbNullChar).Trim)
+                        DGW2.Rows.Add(Riga)
 
                 End Select
 

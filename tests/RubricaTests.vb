@@ -15,6 +15,7 @@ Public Class RubricaTests
     Public Sub ShowsTwentyOnePagesAndSavesEditsOnPageChangeAndOnClose()
         Prepare()
         Sql(ImportStz, "UPDATE TabPage3 SET Testo = 'Anna', Numero = '555' WHERE Id = 25")
+        Sql(ImportStz, "UPDATE TabPage1 SET Testo = 'Carla', Numero = '123' WHERE Id = 21")
         Open()
         Assert.Equal(21, Ui(Function() Book().TabControl1.TabCount))
         Assert.Equal(40, Ui(Function() Book().DGW1.RowCount + Book().DGW2.RowCount))
@@ -29,6 +30,15 @@ Public Class RubricaTests
                Book().BtnClose.PerformClick()
            End Sub)
         Assert.Equal("777", Sql(ImportStz, "SELECT Numero FROM TabPage3 WHERE Id = 26"))
+        ' Reopened, the first row of each grid keeps its name as the focus moves between them.
+        Ui(Sub() Main.RubricToolStripMenuItem.PerformClick())
+        Ui(Sub()
+               Book().DGW2.Focus()
+               Book().DGW1.Focus()
+               Book().TabControl1.SelectedIndex = 1
+           End Sub)
+        Assert.Equal("Bruno", Sql(ImportStz, "SELECT Testo FROM TabPage1 WHERE Id = 1"))
+        Assert.Equal("Carla", Sql(ImportStz, "SELECT Testo FROM TabPage1 WHERE Id = 21"))
     End Sub
 
     <Fact>
