@@ -118,19 +118,13 @@ Public Class OtherWindowsTests
         Fresh()
         Thread.Sleep(1100)
         Ui(Sub() Main.LanciaToolStripMenuItem.PerformClick())
-        Dim note As FrmPanel1 = Nothing
-        Assert.True(WaitFor(Function()
-                                note = Find(Of FrmPanel1)()
-                                Return note IsNot Nothing
-                            End Function))
+        Dim note As FrmPanel1 = Shown(Of FrmPanel1)()
+        Assert.NotNull(note)
         Ui(Sub() note.txtTesto.Text = "colour me")
         ClickOn(note.txtTesto)
         Press("ctrl", "c")
-        Dim colour As FrmColor = Nothing
-        Assert.True(WaitFor(Function()
-                                colour = Find(Of FrmColor)()
-                                Return colour IsNot Nothing
-                            End Function))
+        Dim colour As FrmColor = Shown(Of FrmColor)()
+        Assert.NotNull(colour)
         Dim swatch As Color = Ui(Function() colour.btnColor3.BackColor)
         Ui(Sub() colour.btnColor3.PerformClick())
         Assert.Equal(swatch.ToArgb(), Ui(Function() note.BackColor.ToArgb()))
@@ -148,11 +142,8 @@ Public Class OtherWindowsTests
         Fresh()
         Try
             Ui(Sub() Main.ShortCutsToolStripMenuItem.PerformClick())
-            Dim panel As FrmShort = Nothing
-            Assert.True(WaitFor(Function()
-                                    panel = Find(Of FrmShort)()
-                                    Return panel IsNot Nothing
-                                End Function))
+            Dim panel As FrmShort = Shown(Of FrmShort)()
+            Assert.NotNull(panel)
             Dim rows = Ui(Function() panel.ListView1.Items.Cast(Of ListViewItem)().Select(Function(r) Tuple.Create(r.Name, r.SubItems(1).Text)).ToList())
             Assert.Equal(18, rows.Count)
             For Each r In rows
@@ -198,11 +189,8 @@ Public Class OtherWindowsTests
         Try
             Dim open = Function() As FrmSounds
                            Ui(Sub() Main.SoundSettingsToolStripMenuItem.PerformClick())
-                           Dim s As FrmSounds = Nothing
-                           Assert.True(WaitFor(Function()
-                                                   s = Find(Of FrmSounds)()
-                                                   Return s IsNot Nothing
-                                               End Function))
+                           Dim s As FrmSounds = Shown(Of FrmSounds)()
+                           Assert.NotNull(s)
                            Return s
                        End Function
             Dim form As FrmSounds = open()
@@ -272,11 +260,8 @@ Public Class OtherWindowsTests
     Public Sub InfoShowsTheVersionItsDiagnosticsAndTheHelpItemsRun()
         Fresh()
         Ui(Sub() Main.InfoToolStripMenuItem.PerformClick())
-        Dim info As frmInfo = Nothing
-        Assert.True(WaitFor(Function()
-                                info = Find(Of frmInfo)()
-                                Return info IsNot Nothing
-                            End Function))
+        Dim info As frmInfo = Shown(Of frmInfo)()
+        Assert.NotNull(info)
         Assert.EndsWith("1.0.0.0", Ui(Function() info.Label4.Text))
         Ui(Sub() info.btnInfo.PerformClick())
         Dim diag As FrmError = Find(Of FrmError)()
