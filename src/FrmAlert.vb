@@ -261,8 +261,8 @@ Public Class FrmAlert
         ' If the time is in the past, Yes moves it to the current minute, e.g. 14:37:52 becomes
         ' 14:37:00. Any other answer reloads the note's values and leaves the pop-up open.
         If dataora < Now Then
-            FrmError.PictureBox1.Image = SystemIcons.Information.ToBitmap
-            FrmError.lblErrorText.Text = dataora.ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture) & _
+            FrmConferma.PictureBox1.Image = SystemIcons.Information.ToBitmap
+            FrmConferma.Label1.Text = dataora.ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture) & _
             ResStrings.error9 & _
             dataora.ToString("HH:mm", System.Globalization.CultureInfo.InvariantCulture) & _
             ResStrings.error10

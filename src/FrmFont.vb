@@ -321,55 +321,55 @@ Public Class FrmFont
                 With FrmPanel1.txtTesto
                     .Font = oFont
                     .TextAlign = oAligned
-                    .SelectionStart = FrmPanel1.Text.Length
+                    .SelectionStart = FrmPanel1.txtTesto.Text.Length
                 End With
             Case CStr(NameOf(FrmPanel2))
                 With FrmPanel2.txtTesto
                     .Font = oFont
                     .TextAlign = oAligned
-                    .SelectionStart = FrmPanel2.Text.Length
+                    .SelectionStart = FrmPanel2.txtTesto.Text.Length
                 End With
             Case CStr(NameOf(FrmPanel3))
                 With FrmPanel3.txtTesto
                     .Font = oFont
                     .TextAlign = oAligned
-                    .SelectionStart = FrmPanel3.Text.Length
+                    .SelectionStart = FrmPanel3.txtTesto.Text.Length
                 End With
             Case CStr(NameOf(FrmPanel4))
                 With FrmPanel4.txtTesto
                     .Font = oFont
                     .TextAlign = oAligned
-                    .SelectionStart = FrmPanel4.Text.Length
+                    .SelectionStart = FrmPanel4.txtTesto.Text.Length
                 End With
             Case CStr(NameOf(FrmPanel5))
                 With FrmPanel5.txtTesto
                     .Font = oFont
                     .TextAlign = oAligned
-                    .SelectionStart = FrmPanel5.Text.Length
+                    .SelectionStart = FrmPanel5.txtTesto.Text.Length
                 End With
             Case CStr(NameOf(FrmPanel6))
                 With FrmPanel6.txtTesto
                     .Font = oFont
                     .TextAlign = oAligned
-                    .SelectionStart = FrmPanel6.Text.Length
+                    .SelectionStart = FrmPanel6.txtTesto.Text.Length
                 End With
             Case CStr(NameOf(FrmPanel7))
                 With FrmPanel7.txtTesto
                     .Font = oFont
                     .TextAlign = oAligned
-                    .SelectionStart = FrmPanel7.Text.Length
+                    .SelectionStart = FrmPanel7.txtTesto.Text.Length
                 End With
             Case CStr(NameOf(FrmPanel8))
                 With FrmPanel8.txtTesto
                     .Font = oFont
                     .TextAlign = oAligned
-                    .SelectionStart = FrmPanel8.Text.Length
+                    .SelectionStart = FrmPanel8.txtTesto.Text.Length
                 End With
             Case CStr(NameOf(FrmPanel9))
                 With FrmPanel9.txtTesto
                     .Font = oFont
                     .TextAlign = oAligned
-                    .SelectionStart = FrmPanel9.Text.Length
+                    .SelectionStart = FrmPanel9.txtTesto.Text.Length
                 End With
         End Select
     End Sub

@@ -84,8 +84,12 @@ Public Class FrmListN
         ' Clicks on the column header arrive with RowIndex -1.
         If e.RowIndex < 0 Then Exit Sub
         ' Column 3 is the close button column. A click on any other cell replaces the clipboard
-        ' with that cell's text.
-        If DataGrid1.CurrentCell.ColumnIndex <> 3 Then Clipboard.Clear() : Clipboard.SetText(DataGrid1.CurrentCell.Value.ToString) : Exit Sub
+        ' with that cell's text; an empty cell only empties the clipboard.
+        If DataGrid1.CurrentCell.ColumnIndex <> 3 Then
+            Clipboard.Clear()
+            If DataGrid1.CurrentCell.Value.ToString <> String.Empty Then Clipboard.SetText(DataGrid1.CurrentCell.Value.ToString)
+            Exit Sub
+        End If
         'qui chiudo la busta nei futuri.
         ChiudiBustaInFuturo(DataGrid1(5, DataGrid1.CurrentCell.RowIndex).Value)
         ' Reload so the closed note leaves the list.
@@ -200,18 +204,18 @@ Public Class FrmListN
             ' the last printed row. They are reset only when the last page has been printed.
             Static RecordIniziale As Integer = 0
             Static RecordAttuale As Integer = 0
-            ' The extra 1 counts the header row, which the page count must include.
+            ' The extra 1 counts the header row, which the loop below uses as its end.
             Dim grigliasize = DataGrid1.Rows.Count + 1
             ' CInt rounds to the nearest whole number. A margin height of 900 with a row height of
             ' 22 gives 40.9, which becomes 41.
             Dim itemsPerPage As Integer = CInt(e.MarginBounds.Height / rowHeight)
             Dim numPagesReqd As Integer
-            ' This rounds up. With grigliasize 41 (40 rows plus the header) and 20 per page, 41 \
-            ' 20 = 2 plus a remainder gives 3 pages.
-            If grigliasize Mod itemsPerPage > 0 Then
-                numPagesReqd = (grigliasize \ itemsPerPage) + 1
+            ' Each page holds itemsPerPage - 1 rows under its header, and this rounds up. With 39
+            ' rows and 20 per page, 39 \ 19 = 2 plus a remainder gives 3 pages.
+            If (grigliasize - 1) Mod (itemsPerPage - 1) > 0 Then
+                numPagesReqd = ((grigliasize - 1) \ (itemsPerPage - 1)) + 1
             Else
-                numPagesReqd = grigliasize \ itemsPerPage
+                numPagesReqd = (grigliasize - 1) \ (itemsPerPage - 1)
             End If
 
             ' Printing starts 80 page units from the left edge, which is 0.8 inch in the default

@@ -63,8 +63,8 @@ Public Class FrmListO
     End Sub
 
     ''' <summary>
-    ''' Refills the grid from table Post, filtered by TESTO when the search box has text. Any
-    ''' exception is swallowed by the Catch, so the grid can be left empty or partly filled.
+    ''' Refills the grid from table Post, filtered by TESTO when the search box has text. An
+    ''' exception shows its message, and the grid can be left empty or partly filled.
     ''' </summary>
     Private Sub PopolaGrid()
 
@@ -92,7 +92,7 @@ Public Class FrmListO
             Else
                 ' The search text goes in as a parameter wrapped in wildcards, so "milk" becomes
                 ' "%milk%" and matches anywhere in the text.
-                comand = New OleDbDataAdapter("SELECT * FROM " & TY & " WHERE " & Chr(34) & "TESTO" & Chr(34) & " LIKE ?", pathdata)
+                comand = New OleDbDataAdapter("SELECT * FROM " & TY & " WHERE TESTO LIKE ?", pathdata)
                 comand.SelectCommand.Parameters.AddWithValue("?", "%" & txtSearch.Text & "%")
             End If
 
@@ -147,7 +147,10 @@ Public Class FrmListO
 
         Catch ex As Exception
             CodePosition = 193
-
+            FrmError.PictureBox1.Image = SystemIcons.Error.ToBitmap
+            FrmError.lblErrorText.Text = ex.Message.ToString
+            FrmError.ShowDialog()
+            FrmError.Dispose()
 
         Finally
             pathdata.Close()
@@ -172,10 +175,12 @@ Public Class FrmListO
 
         ' Column 3 is the Cancel button column, given the AddRange order in the designer: CT, C2,
         ' C3, Cancel, DataCompleta. Reordering the columns breaks this index and the key read from
-        ' column 4.
+        ' column 4. Clicks on the column header arrive with RowIndex -1; an empty cell only
+        ' empties the clipboard.
+        If e.RowIndex < 0 Then Exit Sub
         If DataGrid1.CurrentCell.ColumnIndex <> 3 Then
             Clipboard.Clear()
-            Clipboard.SetText(DataGrid1.CurrentCell.Value.ToString)
+            If DataGrid1.CurrentCell.Value.ToString <> String.Empty Then Clipboard.SetText(DataGrid1.CurrentCell.Value.ToString)
         Else
             ' Deletes the note keyed by the hidden column, then reloads so the grid matches the
             ' table.
@@ -405,6 +410,10 @@ Public Class FrmListO
 
         Catch ex As Exception
             CodePosition = 199
+            FrmError.PictureBox1.Image = SystemIcons.Error.ToBitmap
+            FrmError.lblErrorText.Text = ex.Message.ToString
+            FrmError.ShowDialog()
+            FrmError.Dispose()
         Finally
             pathdata.Close()
             If Not (comand Is Nothing) Then

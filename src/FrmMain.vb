@@ -518,6 +518,9 @@ Public Class FrmMain
 
         End Select
 
+        'Se l'opzione è disabilitata esce
+        If My.Settings.SCutsEnabled = False Then Exit Sub
+
         'Disabilitato stato di edit del shortcut
         If EditingShortcut = True Then Exit Sub
 
@@ -1381,8 +1384,8 @@ Public Class FrmMain
 
     ''' <summary>
     ''' Copies columns 0 to 10 into the table of the same name in the log database, so that table
-    ''' needs at least 11 columns in the same order. Errors are swallowed, and the caller deletes
-    ''' the source row either way.
+    ''' needs at least 11 columns in the same order. An error is passed on to the caller, which
+    ''' then stops before deleting the source row.
     ''' </summary>
     Private Shared Sub CreateLogStickie(ByVal Row As DataRow)
 
@@ -1434,6 +1437,7 @@ Public Class FrmMain
 
         Catch ex As Exception
             CodePosition = 68
+            Throw
 
         Finally
             DbCon.Close()
@@ -1727,12 +1731,12 @@ Public Class FrmMain
             'Ottengo la versione del prodotto Attuale immagazzinata per questa applicazione
             Dim FileVersion As Integer = CInt(Application.ProductVersion.Replace(ResStrings.Letter18, String.Empty))
             'Mi faccio il valore del file remoto
-            Dim CurrenwebVersion As Integer = CInt(WebData.Trim)
+            Dim CurrenwebVersion As Integer
 
             ' Both sides are integers, the local one after removing Letter18 from ProductVersion.
-            ' The remote file must hold only an integer. For example, a local 1234 against a
-            ' remote 1235 shows FrmUnlimited.
-            If CurrenwebVersion > FileVersion Then
+            ' A remote file that holds anything but an integer is skipped. For example, a local
+            ' 1234 against a remote 1235 shows FrmUnlimited.
+            If Integer.TryParse(WebData.Trim, CurrenwebVersion) AndAlso CurrenwebVersion > FileVersion Then
 
                 FrmUnlimited.ShowDialog()
 
@@ -2147,6 +2151,9 @@ Public Class FrmMain
 
         CodePosition = 80
 
+        ' Already enabled: nothing to change.
+        If EnabledToolStripMenuItem.Checked = True Then Exit Sub
+
         If EnabledToolStripMenuItem.Checked = True Then
 
             EnabledToolStripMenuItem.Checked = False
@@ -2184,6 +2191,9 @@ Public Class FrmMain
     Private Sub DisabledToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DisabledToolStripMenuItem.Click
 
         CodePosition = 81
+
+        ' Already disabled: nothing to change.
+        If DisabledToolStripMenuItem.Checked = True Then Exit Sub
 
         If EnabledToolStripMenuItem.Checked = True Then
 

@@ -75,20 +75,21 @@ Partial Public Class FrmPanel1
                 Threading.Thread.Sleep(30)
             Loop Until Not BW_Salva.IsBusy
         End If
-        ' An empty or whitespace-only note writes nothing on close: its row is neither deleted,
-        ' archived nor updated.
+        ' An empty or whitespace-only note is neither archived nor updated on close: its row, if
+        ' an earlier save wrote one, is deleted.
         If Me.txtTesto.Text.Trim.Length > 0 Then
             ' A forced close (dragged off the bottom) deletes the row; an alarm at or before now
-            ' deletes it from the main database and inserts a copy into the expired one; otherwise
-            ' the row is saved with state 2.
+            ' inserts a copy into the expired database and, once that is written, deletes the row
+            ' from the main one; otherwise the row is saved with state 2.
             If _ForceClose Then
                 Rimuovi_Data()
             ElseIf System.DateTime.Compare(Now, _TheAlarmDateTime) >= 0 Then
-                Rimuovi_Data()
-                RendiScadutoPanel()
+                If RendiScadutoPanel() Then Rimuovi_Data()
             Else
                 SalvaSetupPanel()
             End If
+        Else
+            Rimuovi_Data()
         End If
 
     End Sub
@@ -514,6 +515,9 @@ Partial Public Class FrmPanel1
                     Threading.Thread.Sleep(300)
                     If Not BW_Salva.IsBusy Then
                         BW_Salva.RunWorkerAsync()
+                    Else
+                        ' No save started, so the note stays dirty for a later trigger.
+                        _TextChanged = True
                     End If
                 End If
             End If
@@ -602,43 +606,48 @@ Partial Public Class FrmPanel1
                 End If
             Next
             If Panel_Found Then
-                DR_Pan.BeginEdit()
-                DR_Pan.Item(1) = _TheAlarmDateTime
-                DR_Pan.Item(2) = Me.Width
-                DR_Pan.Item(3) = Me.Height
-                DR_Pan.Item(4) = Me.BackColor.ToArgb
-                DR_Pan.Item(5) = Me.txtTesto.Font.FontFamily.Name.Trim
-                DR_Pan.Item(6) = CInt(Me.txtTesto.TextAlign)
-                DR_Pan.Item(7) = Me.txtTesto.Text
-                ' Column 8 holds 1 while the alarm is still ahead and 0 once it has passed;
-                ' SalvaSetupPanel and RendiScadutoPanel write 2.
-                If _TheAlarmDateTime > Now Then
-                    DR_Pan.Item(8) = 1
-                Else
-                    DR_Pan.Item(8) = 0
-                End If
-                DR_Pan.Item(9) = Me.txtTesto.Font.Size
-                DR_Pan.Item(10) = Me.txtTesto.Font.Style
-                DR_Pan.EndEdit()
+                ' The note's values are read on the UI thread, which owns its controls.
+                Me.Invoke(New MethodInvoker(Sub()
+                    DR_Pan.BeginEdit()
+                    DR_Pan.Item(1) = _TheAlarmDateTime
+                    DR_Pan.Item(2) = Me.Width
+                    DR_Pan.Item(3) = Me.Height
+                    DR_Pan.Item(4) = Me.BackColor.ToArgb
+                    DR_Pan.Item(5) = Me.txtTesto.Font.FontFamily.Name.Trim
+                    DR_Pan.Item(6) = CInt(Me.txtTesto.TextAlign)
+                    DR_Pan.Item(7) = Me.txtTesto.Text
+                    ' Column 8 holds 1 while the alarm is still ahead and 0 once it has passed;
+                    ' SalvaSetupPanel and RendiScadutoPanel write 2.
+                    If _TheAlarmDateTime > Now Then
+                        DR_Pan.Item(8) = 1
+                    Else
+                        DR_Pan.Item(8) = 0
+                    End If
+                    DR_Pan.Item(9) = Me.txtTesto.Font.Size
+                    DR_Pan.Item(10) = Me.txtTesto.Font.Style
+                    DR_Pan.EndEdit()
+                End Sub))
                 UCM_DataAdapter.Update(UCM_DS, String_Table)
             Else
-                Dim DR_Riga_Panel As DataRow = UCM_DataTable.NewRow
-                DR_Riga_Panel.Item(0) = _TheDateTime
-                DR_Riga_Panel.Item(1) = _TheAlarmDateTime
-                DR_Riga_Panel.Item(2) = Me.Width
-                DR_Riga_Panel.Item(3) = Me.Height
-                DR_Riga_Panel.Item(4) = Me.BackColor.ToArgb
-                DR_Riga_Panel.Item(5) = Me.txtTesto.Font.FontFamily.Name.Trim
-                DR_Riga_Panel.Item(6) = CInt(Me.txtTesto.TextAlign)
-                DR_Riga_Panel.Item(7) = Me.txtTesto.Text
-                If _TheAlarmDateTime > Now Then
-                    DR_Riga_Panel.Item(8) = 1
-                Else
-                    DR_Riga_Panel.Item(8) = 0
-                End If
-                DR_Riga_Panel.Item(9) = Me.txtTesto.Font.Size
-                DR_Riga_Panel.Item(10) = Me.txtTesto.Font.Style
-                UCM_DataTable.Rows.Add(DR_Riga_Panel)
+                Me.Invoke(New MethodInvoker(Sub()
+                    Dim DR_Riga_Panel As DataRow = UCM_DataTable.NewRow
+                    DR_Riga_Panel.Item(0) = _TheDateTime
+                    DR_Riga_Panel.Item(1) = _TheAlarmDateTime
+                    DR_Riga_Panel.Item(2) = Me.Width
+                    DR_Riga_Panel.Item(3) = Me.Height
+                    DR_Riga_Panel.Item(4) = Me.BackColor.ToArgb
+                    DR_Riga_Panel.Item(5) = Me.txtTesto.Font.FontFamily.Name.Trim
+                    DR_Riga_Panel.Item(6) = CInt(Me.txtTesto.TextAlign)
+                    DR_Riga_Panel.Item(7) = Me.txtTesto.Text
+                    If _TheAlarmDateTime > Now Then
+                        DR_Riga_Panel.Item(8) = 1
+                    Else
+                        DR_Riga_Panel.Item(8) = 0
+                    End If
+                    DR_Riga_Panel.Item(9) = Me.txtTesto.Font.Size
+                    DR_Riga_Panel.Item(10) = Me.txtTesto.Font.Style
+                    UCM_DataTable.Rows.Add(DR_Riga_Panel)
+                End Sub))
                 UCM_DataAdapter.Update(UCM_DS, String_Table)
             End If
         Catch ex As Exception
@@ -711,9 +720,9 @@ Partial Public Class FrmPanel1
     End Sub
     ''' <summary>
     ''' Always inserts a new row with state 2 into the expired-notes database, never updates one;
-    ''' the font columns come from the default panel settings.
+    ''' the font columns come from the default panel settings. Returns True once the row is written.
     ''' </summary>
-    Private Sub RendiScadutoPanel()
+    Private Function RendiScadutoPanel() As Boolean
         CodePosition = 430
         Dim String_Connection As String
         Dim String_Table As String
@@ -750,6 +759,7 @@ Partial Public Class FrmPanel1
             DR_Riga_Panel.Item(10) = My.Settings.P_Font.Style
             UCM_DataTable.Rows.Add(DR_Riga_Panel)
             UCM_DataAdapter.Update(UCM_DS, String_Table)
+            RendiScadutoPanel = True
             '
         Catch ex As Exception
             CodePosition = 432
@@ -764,7 +774,7 @@ Partial Public Class FrmPanel1
                 UCM_DataTable.Dispose()
             End If
         End Try
-    End Sub
+    End Function
     '
     '
     '

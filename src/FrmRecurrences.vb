@@ -124,8 +124,8 @@ Public Class FrmRecurrences
                 End If
 
                 ' Values must follow the column order C2, C3, Notify, Cancel, VereDate. Column 4
-                ' is the sort key.
-                Me.DataGrid1.Rows.Add(dateString1, row.ItemArray(2), state, ResStrings.DeleteText, dateString)
+                ' is the sort key. The row's Tag keeps the stored date, which a delete matches.
+                Me.DataGrid1.Rows(Me.DataGrid1.Rows.Add(dateString1, row.ItemArray(2), state, ResStrings.DeleteText, dateString)).Tag = ddate
 
             Next row
 
@@ -269,12 +269,13 @@ Public Class FrmRecurrences
     Private Sub DataGrid1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGrid1.CellClick
         CodePosition = 247
 
-        ' Only clicks in the button column (index 3) delete. Clicks elsewhere are ignored.
+        ' Only clicks in the button column (index 3) delete. Clicks elsewhere, and on the column
+        ' header (RowIndex -1), are ignored.
+        If e.RowIndex < 0 Then Exit Sub
         If DataGrid1.CurrentCell.ColumnIndex <> 3 Then Exit Sub
 
-        ' Cell 0 holds only day and month text. Delete_Record reads only the Day of the converted
-        ' date.
-        Delete_Record(CType(DataGrid1.CurrentRow.Cells(0).Value, DateTime), DataGrid1.CurrentRow.Cells(1).Value.ToString())
+        ' Cell 0 holds only day and month text, so the stored date comes from the row's Tag.
+        Delete_Record(CType(DataGrid1.CurrentRow.Tag, DateTime), DataGrid1.CurrentRow.Cells(1).Value.ToString())
 
         Load_Form_Personalization()
     End Sub
@@ -319,9 +320,9 @@ Public Class FrmRecurrences
 
                 Dim date1 As Date = CDate(row(1))
 
-                ' Rows match on day of month and trimmed text only. Month and year are not
-                ' compared, so the first row found with that day and text is removed.
-                If (date1.Day = ddate.Day) AndAlso (row(2).ToString().Trim() = test.Trim()) Then
+                ' Rows match on the stored date and the trimmed text, so the first row found
+                ' with both is removed.
+                If (date1 = ddate) AndAlso (row(2).ToString().Trim() = test.Trim()) Then
 
                     row.BeginEdit()
                     row.Delete()

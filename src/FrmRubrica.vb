@@ -190,11 +190,11 @@ Public Class FrmRubrica
 
                     Case 1 To 20
                         Riga = New DataGridViewRow
-                        Riga.CreateCells(DGW1, myDataRow.ItemArray(2).ToString.Replace(Chr(13), vbNullChar).Trim, myDataRow.ItemArray(3).ToString.Replace(Chr(13), vbNullChar).Trim)
+                        Riga.CreateCells(DGW1, myDataRow.ItemArray(2).ToString.Replace(Chr(13), vbNullString).Trim, myDataRow.ItemArray(3).ToString.Replace(Chr(13), vbNullString).Trim)
                         DGW1.Rows.Add(Riga)
                     Case Else
                         Riga = New DataGridViewRow
-                        Riga.CreateCells(DGW2, myDataRow.ItemArray(2).ToString.Replace(Chr(13), vbNullChar).Trim, myDataRow.ItemArray(3).ToString.Replace(Chr(13), vbNullChar).Trim)
+                        Riga.CreateCells(DGW2, myDataRow.ItemArray(2).ToString.Replace(Chr(13), vbNullString).Trim, myDataRow.ItemArray(3).ToString.Replace(Chr(13), vbNullString).Trim)
                         DGW2.Rows.Add(Riga)
 
                 End Select
@@ -267,12 +267,16 @@ Public Class FrmRubrica
 
             Next
             ' The flag is cleared only when every row was written; after a failure it stays set,
-            ' so the next page change or close tries again.
+            ' so the next page change or close tries again, and the message tells why.
             LocalChangeFlag = False
 
         Catch ex As Exception
 
             CodePosition = 432
+            FrmError.PictureBox1.Image = SystemIcons.Error.ToBitmap
+            FrmError.lblErrorText.Text = ex.Message.ToString
+            FrmError.ShowDialog()
+            FrmError.Dispose()
 
         Finally
 
@@ -324,6 +328,8 @@ Public Class FrmRubrica
 
         If LocalChangeFlag Then
             SalvaElenco(TabControl1.SelectedTab.Text.Replace(Chr(45), Chr(101)))
+            ' A page that could not be written stays open with its edits.
+            If LocalChangeFlag Then Exit Sub
         End If
 
         Me.Close()
@@ -494,6 +500,8 @@ Public Class FrmRubrica
         Catch ex As Exception
 
             CodePosition = 404
+            ' A failure after SearchFlag was set must not leave later tab changes without loading.
+            SearchFlag = False
 
         Finally
             ConnettoreDB.Close()

@@ -61,6 +61,19 @@ Public Class ListOTests
     End Sub
 
     <Fact>
+    Public Sub AnEmptyCellCopiesNothingAndAHeaderClickDeletesNothing()
+        Open("", "second")
+        Ui(Sub()
+               List().DataGrid1.CurrentCell = List().DataGrid1(2, 0)
+               Raise(List().DataGrid1, "OnCellClick", New DataGridViewCellEventArgs(2, 0))
+               ' Mono raises no CellClick for a header; Windows raises it with RowIndex -1.
+               List().DataGrid1.CurrentCell = List().DataGrid1(3, 1)
+               Raise(List(), "DataGrid1_CellClick", List().DataGrid1, New DataGridViewCellEventArgs(3, -1))
+           End Sub)
+        Assert.Equal(2L, Sql(DbnameLogs, "SELECT COUNT(*) FROM Post"))
+    End Sub
+
+    <Fact>
     Public Sub DeleteBeforeDateAsksThenDeletesTheOlderNotes()
         Open("2024", "2025", "2026")
         Ui(Sub() List().DateTimePicker1.Value = New Date(2025, 3, 1, 23, 0, 0))

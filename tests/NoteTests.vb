@@ -168,6 +168,10 @@ Public Class NoteTests
                      New Object() {row(2), row(3), row(4), row(5), CSng(row(9))})
         ' The alarm of a new note lies just before its creation, so its state is 0.
         Assert.Equal(0, row(8))
+        ' Emptied and closed, the note leaves the database.
+        Ui(Sub() n.txtTesto.Text = "")
+        Key(n, Keys.F12)
+        Assert.Empty(Sql(Dbname, "select * from Post"))
     End Sub
 
     <Fact>
@@ -178,6 +182,11 @@ Public Class NoteTests
                later.txtTesto.Text = "later"
                later.G_Add_Seconds(3600)
            End Sub)
+        ' With the shortcuts turned off, the close key does nothing.
+        S.SCutsEnabled = False
+        Key(later, Keys.F12)
+        S.SCutsEnabled = True
+        Assert.True(Ui(Function() later.Visible))
         Key(later, Keys.F12)
         Assert.False(Ui(Function() later.Visible))
         ' Closed before its first save, it is written as a new row, with the family name as every save writes it.
@@ -187,6 +196,13 @@ Public Class NoteTests
         Key(past, Keys.F12)
         Assert.Empty(Sql(Dbname, "select * from Post where TESTO = 'past'"))
         Assert.Equal(2, Sql(DbnameLogs, "select Stato from Post where TESTO = 'past'").Single()(0))
+        ' A passed note that the expired database cannot take stays in the notes database.
+        Dim kept As FrmPanel1 = NewNote()
+        Ui(Sub() kept.txtTesto.Text = "kept")
+        Assert.True(WaitFor(Function() Sql(Dbname, "select * from Post where TESTO = 'kept'").Count = 1))
+        Sql(DbnameLogs, "alter table Post rename to Gone")
+        Key(kept, Keys.F12)
+        Assert.Single(Sql(Dbname, "select * from Post where TESTO = 'kept'"))
     End Sub
 
     <Fact>
@@ -346,6 +362,7 @@ Public Class NoteTests
         a = Open(Of FrmAlert)()
         Ui(Sub() a.MonthCalendar1.OnDayPressed(Today.AddDays(-1), False))
         Dim c As FrmConferma = Modal(Of FrmConferma)(Sub() a.btnOK.PerformClick())
+        Assert.Contains(ResStrings.error9, Ui(Function() c.Label1.Text))
         Ui(Sub() c.btnConferma.PerformClick())
         Assert.True(WaitFor(Function() Math.Abs((Alarm(n) - Now).TotalSeconds) < 61 AndAlso Alarm(n).Second = 0))
     End Sub

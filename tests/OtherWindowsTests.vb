@@ -114,6 +114,16 @@ Public Class OtherWindowsTests
     End Sub
 
     <Fact>
+    Public Sub AHeaderClickOnTheEmptyRecurrencesListDoesNothing()
+        Fresh()
+        Ui(Sub() Main.RecourrencesToolStripMenuItem.PerformClick())
+        Dim r As FrmRecurrences = Shown(Of FrmRecurrences)()
+        ' Mono raises no CellClick for a header; Windows raises it with RowIndex -1.
+        Ui(Sub() Raise(r, "DataGrid1_CellClick", r.DataGrid1, New DataGridViewCellEventArgs(3, -1)))
+        ExitProgram()
+    End Sub
+
+    <Fact>
     Public Sub CtrlCOpensFrmColorOnTheFocusedNoteAndTheNoteSavesTheColour()
         Fresh()
         Thread.Sleep(1100)

@@ -63,6 +63,43 @@ Public Class RubricaTests
     End Sub
 
     <Fact>
+    Public Sub ALineBreakShowsWithoutItsCarriageReturn()
+        Prepare()
+        Sql(ImportStz, "UPDATE TabPage1 SET Testo = 'Anna' || char(13) || char(10) || 'Rossi' WHERE Id = 1")
+        Open()
+        Assert.Equal("Anna" & vbLf & "Rossi", Ui(Function() Book().DGW1(0, 0).Value))
+    End Sub
+
+    <Fact>
+    Public Sub AFailedSaveIsToldAndCloseKeepsTheEditedPageOpen()
+        Prepare()
+        Open()
+        Ui(Sub() Book().DGW1(0, 0).Value = "Bruno")
+        Sql(ImportStz, "ALTER TABLE TabPage1 RENAME TO Gone")
+        Post(Sub() Book().BtnClose.PerformClick())
+        Dim m As FrmError = Shown(Of FrmError)()
+        Answer(m, Sub() m.btnOK.PerformClick())
+        Assert.Equal("Bruno", Ui(Function() Book().DGW1(0, 0).Value))
+    End Sub
+
+    ''' <summary>A page shorter than the grids makes the highlight fail; tab changes still load their page.</summary>
+    <Fact>
+    Public Sub AFailedSearchLeavesTabChangesLoadingTheirPage()
+        Prepare()
+        Sql(ImportStz, "DELETE FROM TabPage2 WHERE Id > 25")
+        Sql(ImportStz, "UPDATE TabPage2 SET Testo = 'Zed' WHERE Id = 1")
+        Sql(ImportStz, "UPDATE TabPage1 SET Testo = 'Uno' WHERE Id = 1")
+        Open()
+        Ui(Sub()
+               Book().txtSearch.Text = "Zed"
+               Book().btnSearch.PerformClick()
+           End Sub)
+        Assert.Equal(1, Ui(Function() Book().TabControl1.SelectedIndex))
+        Ui(Sub() Book().TabControl1.SelectedIndex = 0)
+        Assert.Equal("Uno", Ui(Function() Book().DGW1(0, 0).Value))
+    End Sub
+
+    <Fact>
     Public Sub SearchNeedsTwoCharactersAndNoSpace()
         Prepare()
         Open()
