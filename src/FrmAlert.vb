@@ -21,7 +21,7 @@ Public Class FrmAlert
         ParentForm = Parent_Form
     End Sub
 
-    Private Sub FrmCalendar_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmAlert_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CodePosition = 101
 
         ' Only "IT" and "ES" have their own calendar culture. Any other language code gets en-US.
@@ -58,7 +58,7 @@ Public Class FrmAlert
     ''' <summary>
     ''' From here on, showing the calendar also starts the focus timer.
     ''' </summary>
-    Private Sub FrmCalendar_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub FrmAlert_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         FirstLoad = False
     End Sub
 
@@ -68,18 +68,17 @@ Public Class FrmAlert
     End Sub
 #End Region
 
-#Region " Textobox "
+#Region " txtOre "
     ''' <summary>
-    ''' This handles Click, not GotFocus. Selecting all the text lets the next keystroke replace the
-    ''' hours.
+    ''' Selecting all the text lets the next keystroke replace the hours.
     ''' </summary>
-    Private Sub TextBox8_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOre.Click
+    Private Sub txtOre_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOre.Click
         Me.txtOre.SelectionStart = 0
         Me.txtOre.SelectionLength = Me.txtOre.Text.Length
         Me.MonthCalendar1.Visible = False
     End Sub
 
-    Private Sub TextBox8_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOre.LostFocus
+    Private Sub txtOre_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOre.LostFocus
         ' The error dialog takes focus, so this LostFocus fires while the box was just cleared.
         ' The flag skips that one call so the box is not padded back to "00".
         If ErroreVisibile_Ora = True Then
@@ -95,7 +94,7 @@ Public Class FrmAlert
         End If
     End Sub
 
-    Private Sub TxtKeyReleased_txtOre(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtOre.KeyUp
+    Private Sub txtOre_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtOre.KeyUp
         CodePosition = 102
 
         Dim Carattere As Integer
@@ -156,14 +155,14 @@ Public Class FrmAlert
     End Sub
 #End Region
 
-#Region " TextBox2 "
-    Private Sub TextBox2_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMinuti.Click
+#Region " txtMinuti "
+    Private Sub txtMinuti_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMinuti.Click
         Me.txtMinuti.SelectionStart = 0
         Me.txtMinuti.SelectionLength = Me.txtMinuti.Text.Length
         Me.MonthCalendar1.Visible = False
     End Sub
 
-    Private Sub TextBox2_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMinuti.LostFocus
+    Private Sub txtMinuti_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMinuti.LostFocus
         If ErroreVisibile_Min = True Then
             ErroreVisibile_Min = False
             Exit Sub
@@ -176,7 +175,7 @@ Public Class FrmAlert
         End If
     End Sub
 
-    Private Sub TextBox2_KeyReleased(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtMinuti.KeyUp
+    Private Sub txtMinuti_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtMinuti.KeyUp
         CodePosition = 104
 
         Dim Carattere As Integer
