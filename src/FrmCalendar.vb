@@ -145,7 +145,7 @@ Public Class FrmCalendar
         Me.Close()
     End Sub
 
-    Private Shared Sub OpenLittleTreatyCustomized(paramDate As DateTime)
+    Private Shared Sub OpenNoteOnDay(paramDate As DateTime)
         CodePosition = 114
         LaunchFromWhere = 4
         ' The first of the nine sticky windows that is hidden is used. When all nine are visible,
@@ -240,33 +240,33 @@ Public Class FrmCalendar
         ' notice, and only future days open a note.
         If MonthCalendar1.SelectedDates(0) <= Now.Date Then
             FrmError.PictureBox1.Image = SystemIcons.Information.ToBitmap
-            FrmError.lblErrorText.Text = MonthCalendar1.SelectedDates(0).ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture) & ResStrings.papeldelfindelatipoyyamenimporta
+            FrmError.lblErrorText.Text = MonthCalendar1.SelectedDates(0).ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture) & ResStrings.NotAFutureDay
             FrmError.ShowDialog()
             FrmError.Dispose()
         Else
-            OpenLittleTreatyCustomized(MonthCalendar1.SelectedDates(0))
+            OpenNoteOnDay(MonthCalendar1.SelectedDates(0))
         End If
     End Sub
 
     Private Sub MonthCalendar2_DayClick(sender As Object, e As Pabo.Calendar.DayClickEventArgs) Handles MonthCalendar2.DayClick
         If MonthCalendar2.SelectedDates(0) <= Now.Date Then
             FrmError.PictureBox1.Image = SystemIcons.Information.ToBitmap
-            FrmError.lblErrorText.Text = MonthCalendar2.SelectedDates(0).ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture) & ResStrings.papeldelfindelatipoyyamenimporta
+            FrmError.lblErrorText.Text = MonthCalendar2.SelectedDates(0).ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture) & ResStrings.NotAFutureDay
             FrmError.ShowDialog()
             FrmError.Dispose()
         Else
-            OpenLittleTreatyCustomized(MonthCalendar2.SelectedDates(0))
+            OpenNoteOnDay(MonthCalendar2.SelectedDates(0))
         End If
     End Sub
 
     Private Sub MonthCalendar3_DayClick(sender As Object, e As Pabo.Calendar.DayClickEventArgs) Handles MonthCalendar3.DayClick
         If MonthCalendar3.SelectedDates(0) <= Now.Date Then
             FrmError.PictureBox1.Image = SystemIcons.Information.ToBitmap
-            FrmError.lblErrorText.Text = MonthCalendar3.SelectedDates(0).ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture) & ResStrings.papeldelfindelatipoyyamenimporta
+            FrmError.lblErrorText.Text = MonthCalendar3.SelectedDates(0).ToString(My.Settings.FormatoDate, System.Globalization.CultureInfo.InvariantCulture) & ResStrings.NotAFutureDay
             FrmError.ShowDialog()
             FrmError.Dispose()
         Else
-            OpenLittleTreatyCustomized(MonthCalendar3.SelectedDates(0))
+            OpenNoteOnDay(MonthCalendar3.SelectedDates(0))
         End If
     End Sub
 

@@ -356,9 +356,9 @@ Friend Class ResStrings
     '''<summary>
     '''  Looks up a localized string similar to  is not a future day. Choose a day after today to add a note..
     '''</summary>
-    Friend Shared ReadOnly Property papeldelfindelatipoyyamenimporta() As String
+    Friend Shared ReadOnly Property NotAFutureDay() As String
         Get
-            Return ResourceManager.GetString("papeldelfindelatipoyyamenimporta", resourceCulture)
+            Return ResourceManager.GetString("NotAFutureDay", resourceCulture)
         End Get
     End Property
 

@@ -437,7 +437,7 @@ Public Class NoteTests
         Ui(Sub() c.MonthCalendar2.OnDayPressed(Today.AddDays(2), False))
         Assert.Equal(Today.AddDays(2).AddHours(12), Alarm(Notes().Single()))
         Dim e As FrmError = Modal(Of FrmError)(Sub() c.MonthCalendar2.OnDayPressed(Today.AddDays(-1), False))
-        Assert.EndsWith(ResStrings.papeldelfindelatipoyyamenimporta, Ui(Function() e.lblErrorText.Text))
+        Assert.EndsWith(ResStrings.NotAFutureDay, Ui(Function() e.lblErrorText.Text))
         Ui(Sub() e.btnOK.PerformClick())
         Assert.Single(Notes())
     End Sub
