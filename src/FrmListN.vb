@@ -65,7 +65,7 @@ Public Class FrmListN
                 End With
                 ' Only rows whose item 8 equals 2 are listed. Closing a note sets that item to 1,
                 ' so the note drops off on the next reload.
-                If CInt(drMemory.ItemArray(8)) = 2 Then DataGrid1.Rows.Add({Car1, Car2, drMemory.ItemArray(7).ToString.Replace(ft(-1149339054), ft(-1149340266)).Trim, ResStrings.NomeUtenteCorrente, Car3, Srt})
+                If CInt(drMemory.ItemArray(8)) = 2 Then DataGrid1.Rows.Add({Car1, Car2, drMemory.ItemArray(7).ToString.Replace(ft(-1149339054), ft(-1149340266)).Trim, ResStrings.CloseText, Car3, Srt})
             Next
             DataGrid1.Sort(DataGrid1.Columns(4), ListSortDirection.Ascending)
         Catch exError As Exception

@@ -142,7 +142,7 @@ Public Class FrmListO
 
                 ' Relies on field order: 0 is start, 1 is end and 7 is the note text. Carriage
                 ' returns become ":" so the text stays on one line.
-                DataGrid1.Rows.Add(inizio, fine, dr.ItemArray(7).ToString.Replace(vbCr, ":").Trim, ResStrings.Statotesto, chiaveData)
+                DataGrid1.Rows.Add(inizio, fine, dr.ItemArray(7).ToString.Replace(vbCr, ":").Trim, ResStrings.DeleteText, chiaveData)
             Next
 
         Catch ex As Exception

@@ -419,7 +419,7 @@ Public Class FrmMain
 
     ''' <summary>
     ''' Codes 16, 17 and 18 are Shift, Control and Alt pressed alone. They are ignored so the
-    ''' combination is judged when the main key arrives. UwrongKey is set before every other exit
+    ''' combination is judged when the main key arrives. LastKeyCombination is set before every other exit
     ''' because KeyUp does not compute it again and acts on the value left here.
     ''' </summary>
     Private Sub CheckKeys1_KeyDown(ByVal sender As Object, ByVal e As CheckKeysEventArgs) Handles CheckKeys1.KeyDown
@@ -443,7 +443,7 @@ Public Class FrmMain
         End Select
 
         'Fix for a control strange bug..
-        UwrongKey = FormatKey(KeyIntoString(e))
+        LastKeyCombination = FormatKey(KeyIntoString(e))
 
         'Se l'opzione è disabilitata esce
         If My.Settings.SCutsEnabled = False Then Exit Sub
@@ -452,9 +452,9 @@ Public Class FrmMain
         If EditingShortcut = True Then Exit Sub
 
         'Check if some weird char
-        If UwrongKey = ResStrings.Letter05 Then Exit Sub
+        If LastKeyCombination = ResStrings.Letter05 Then Exit Sub
         ' Letter11 is also the value the context menu treats as no key assigned.
-        If UwrongKey = ResStrings.Letter11 Then Exit Sub
+        If LastKeyCombination = ResStrings.Letter11 Then Exit Sub
 
         'Exit if security
         If e.KeyData.ToString.Length = 1 Then Exit Sub
@@ -462,7 +462,7 @@ Public Class FrmMain
         ' Here the global shortcuts are only marked Handled; their action runs in KeyUp.
         If My.Settings.SCutsEnabled = True Then
 
-            Select Case UwrongKey
+            Select Case LastKeyCombination
                 Case My.Settings.KeyLancia, My.Settings.KeyShowActive, My.Settings.KeyShowOld, My.Settings.KeyShowShortCuts
 
                     e.Handled = True
@@ -483,7 +483,7 @@ Public Class FrmMain
         If OpenedPostitlist.Contains(MyInfo.Handle) = False Then Exit Sub
 
 
-        Select Case UwrongKey
+        Select Case LastKeyCombination
             ' The note-editing keys are marked Handled only while MyInfo.Handle is in
             ' OpenedPostitlist. KeyClose and KeyCalendar are not in either list here.
             Case My.Settings.KeyDayPlus, My.Settings.KeyDayMinus, My.Settings.KeyHourPlus, My.Settings.KeyHourMinus, My.Settings.Key10MinutPlus, My.Settings.Key10MinutMinus, My.Settings.KeyMinutPlus, My.Settings.KeyMinutMinus, My.Settings.KeyAlertCustom, My.Settings.KeyDefault, My.Settings.KeySetFont, My.Settings.KeySetColor
@@ -498,7 +498,7 @@ Public Class FrmMain
 
 
     ''' <summary>
-    ''' Actions run on key release, using the UwrongKey value set by the last KeyDown.
+    ''' Actions run on key release, using the LastKeyCombination value set by the last KeyDown.
     ''' </summary>
     Private Sub CheckKeys1_KeyUp(ByVal sender As Object, ByVal e As CheckKeysEventArgs) Handles CheckKeys1.KeyUp
 
@@ -526,15 +526,15 @@ Public Class FrmMain
 
 
         'Check if some weird char
-        If UwrongKey = ResStrings.Letter05 Then Exit Sub
-        If UwrongKey = ResStrings.Letter11 Then Exit Sub
+        If LastKeyCombination = ResStrings.Letter05 Then Exit Sub
+        If LastKeyCombination = ResStrings.Letter11 Then Exit Sub
 
         'Exit if security
         If e.KeyData.ToString.Length = 1 Then Exit Sub
 
         If My.Settings.SCutsEnabled = True Then
 
-            Select Case UwrongKey
+            Select Case LastKeyCombination
 
                 Case My.Settings.KeyLancia
 
@@ -621,7 +621,6 @@ Public Class FrmMain
 
         'GetFrom Process Name PostIt Handle Active
         Dim FormReturn As Form = Nothing
-        Dim FormStringNname As String = Nothing
 
         'Optimization...
         'Non so perchè ero così paranoicoa fare un loop su tutte le forms 
@@ -632,7 +631,6 @@ Public Class FrmMain
             If form.Handle = MyInfo.Handle Then
 
                 FormReturn = form
-                FormStringNname = form.Name
 
                 Exit For
 
@@ -647,13 +645,10 @@ Public Class FrmMain
 
         End If
 
-        'load value from shortcut.ini
-        Dim Shure As String = UwrongKey
-
         ' Select Case takes the first match, so if two settings hold the same combination the
         ' earlier case wins. The keys in the first Select (launch, lists, panel, calendar) are
         ' tested before these.
-        Select Case Shure
+        Select Case LastKeyCombination
 
             Case My.Settings.KeyAlertCustom
 
@@ -676,7 +671,7 @@ Public Class FrmMain
                 CodePosition = 52
 
                 'Manca font..
-                Select Case FormStringNname
+                Select Case FormReturn.Name
                     Case "FrmPanel1"
 
                         FrmPanel1.Visible = False
@@ -726,15 +721,15 @@ Public Class FrmMain
 
                 e.Handled = True
 
-                Dim TextBoxFromContainsCONTEST As TextBox = Nothing
+                Dim NoteTextBox As TextBox = Nothing
 
                 Try
                     ' Only direct children of the note are searched. If no control has that name,
-                    ' Nothing is passed to FrmFont.GetForm. DirectCast throws when the named
+                    ' Nothing is passed to FrmFont.Show. DirectCast throws when the named
                     ' control is not a TextBox, and that ends the handler.
                     For Each conto As Control In FormReturn.Controls
-                        If conto.Name = ResStrings.FormLetterC02 Then
-                            TextBoxFromContainsCONTEST = DirectCast(conto, TextBox)
+                        If conto.Name = ResStrings.NoteTextBoxName Then
+                            NoteTextBox = DirectCast(conto, TextBox)
                         End If
 
                     Next
@@ -746,7 +741,7 @@ Public Class FrmMain
 
                 End Try
 
-                FrmFont.Show(FormReturn, TextBoxFromContainsCONTEST)
+                FrmFont.Show(FormReturn, NoteTextBox)
                 FrmFont.Show()
 
             Case My.Settings.KeySetColor
@@ -1116,7 +1111,7 @@ Public Class FrmMain
     ''' <summary>
     ''' Centers the first note, in slot order, whose TextBox1 text equals messagi, and colors it
     ''' red. Later notes with the same text are left alone. The check repeats once for each open
-    ''' form whose Text equals ResStrings.ScrWwyy, and does not run when there is none. Reading
+    ''' form whose Text equals ResStrings.NoteCaption, and does not run when there is none. Reading
     ''' FrmPanel1 to FrmPanel9 creates any default instance not yet created. The sound plays
     ''' whether or not a note matched.
     ''' </summary>
@@ -1130,7 +1125,7 @@ Public Class FrmMain
 
             'Condizioni ridondanti ma utili.....
 
-            If form.Text = ResStrings.ScrWwyy Then
+            If form.Text = ResStrings.NoteCaption Then
 
 
                 If FrmPanel1.txtTesto.Text = messagi Then
@@ -1465,7 +1460,7 @@ Public Class FrmMain
         CodePosition = 69
 
         'OK: enabled
-        If IfSingleUsrApp() Then
+        If OnlyMainFormOpen() Then
             LanguagesToolStripMenuItem.Enabled = True
             DateFormatToolStripMenuItem.Enabled = True
         Else
@@ -1731,12 +1726,12 @@ Public Class FrmMain
             'Ottengo la versione del prodotto Attuale immagazzinata per questa applicazione
             Dim FileVersion As Integer = CInt(Application.ProductVersion.Replace(ResStrings.Letter18, String.Empty))
             'Mi faccio il valore del file remoto
-            Dim CurrenwebVersion As Integer
+            Dim WebVersion As Integer
 
             ' Both sides are integers, the local one after removing Letter18 from ProductVersion.
             ' A remote file that holds anything but an integer is skipped. For example, a local
             ' 1234 against a remote 1235 shows FrmUnlimited.
-            If Integer.TryParse(WebData.Trim, CurrenwebVersion) AndAlso CurrenwebVersion > FileVersion Then
+            If Integer.TryParse(WebData.Trim, WebVersion) AndAlso WebVersion > FileVersion Then
 
                 FrmUnlimited.ShowDialog()
 
@@ -1907,7 +1902,7 @@ Public Class FrmMain
     ''' <summary>
     ''' True only when FrmMain is the sole open form.
     ''' </summary>
-    Private Shared Function IfSingleUsrApp() As Boolean
+    Private Shared Function OnlyMainFormOpen() As Boolean
 
         CodePosition = 88
 

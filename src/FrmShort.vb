@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The shortcut panel: lists every key setting. Choosing one sets EditingShortcut, so the key
-''' handlers only format the next combination into UwrongKey; KeyDown then saves it to that
+''' handlers only format the next combination into LastKeyCombination; KeyDown then saves it to that
 ''' setting. The check box switches the shortcuts on and off, with the tray icon following.
 ''' </summary>
 Public Class FrmShort
@@ -25,7 +25,7 @@ Public Class FrmShort
     End Sub
 
     ''' <summary>
-    ''' Runs after CheckKeys has formatted the combination into UwrongKey. Shift, Control and Alt
+    ''' Runs after CheckKeys has formatted the combination into LastKeyCombination. Shift, Control and Alt
     ''' alone wait for the main key, and so does a combination that FrmMain's key handlers ignore.
     ''' The capture ends on the main key's release, so that FrmMain does not run the saved key.
     ''' </summary>
@@ -37,11 +37,11 @@ Public Class FrmShort
         End Select
         e.Handled = True
         e.SuppressKeyPress = True
-        If UwrongKey = ResStrings.Letter05 OrElse UwrongKey = ResStrings.Letter11 OrElse e.KeyData.ToString.Length = 1 Then Exit Sub
+        If LastKeyCombination = ResStrings.Letter05 OrElse LastKeyCombination = ResStrings.Letter11 OrElse e.KeyData.ToString.Length = 1 Then Exit Sub
         Dim item As ListViewItem = ListView1.SelectedItems(0)
-        My.Settings(item.Name) = UwrongKey
+        My.Settings(item.Name) = LastKeyCombination
         My.Settings.Save()
-        item.SubItems(1).Text = UwrongKey
+        item.SubItems(1).Text = LastKeyCombination
         Captured = True
     End Sub
 

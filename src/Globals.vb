@@ -19,7 +19,7 @@ Public Module Globals
     Public OpenedPostitlist As New List(Of IntPtr)
 
     ''' <summary>The last key combination formatted by KeyDown.</summary>
-    Public UwrongKey As String
+    Public LastKeyCombination As String
     ''' <summary>True while FrmShort captures a combination.</summary>
     Public EditingShortcut As Boolean
 

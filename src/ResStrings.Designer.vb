@@ -104,9 +104,9 @@ Friend Class ResStrings
     '''<summary>
     '''  Looks up a localized string similar to txtTesto.
     '''</summary>
-    Friend Shared ReadOnly Property FormLetterC02() As String
+    Friend Shared ReadOnly Property NoteTextBoxName() As String
         Get
-            Return ResourceManager.GetString("FormLetterC02", resourceCulture)
+            Return ResourceManager.GetString("NoteTextBoxName", resourceCulture)
         End Get
     End Property
 
@@ -311,9 +311,9 @@ Friend Class ResStrings
     '''<summary>
     '''  Looks up a localized string similar to Nota Adesiva.
     '''</summary>
-    Friend Shared ReadOnly Property ScrWwyy() As String
+    Friend Shared ReadOnly Property NoteCaption() As String
         Get
-            Return ResourceManager.GetString("ScrWwyy", resourceCulture)
+            Return ResourceManager.GetString("NoteCaption", resourceCulture)
         End Get
     End Property
 
@@ -435,20 +435,11 @@ Friend Class ResStrings
     End Property
 
     '''<summary>
-    '''  Looks up a localized string similar to Delete.
-    '''</summary>
-    Friend Shared ReadOnly Property Statotesto() As String
-        Get
-            Return ResourceManager.GetString("Statotesto", resourceCulture)
-        End Get
-    End Property
-
-    '''<summary>
     '''  Looks up a localized string similar to Close.
     '''</summary>
-    Friend Shared ReadOnly Property NomeUtenteCorrente() As String
+    Friend Shared ReadOnly Property CloseText() As String
         Get
-            Return ResourceManager.GetString("NomeUtenteCorrente", resourceCulture)
+            Return ResourceManager.GetString("CloseText", resourceCulture)
         End Get
     End Property
 
