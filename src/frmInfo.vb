@@ -37,37 +37,37 @@ Public Class frmInfo
 
     Private Sub btnInfo_Click(sender As System.Object,
                               e As System.EventArgs) Handles btnInfo.Click
-        Dim Arq As String
-        Dim tamos As String
-        Dim tVers As String
+        Dim info As String
+        Dim osBits As String
+        Dim processBits As String
 
         If Environment.Is64BitOperatingSystem Then
-            tamos = " 64 bits"
+            osBits = " 64 bits"
         Else
-            tamos = " 32 bits"
+            osBits = " 32 bits"
         End If
 
         If Environment.Is64BitProcess Then
-            tVers = " 64 bits"
+            processBits = " 64 bits"
         Else
-            tVers = " 32 bits"
+            processBits = " 32 bits"
         End If
 
         ' The first line is the path text itself, not the contents of credits.txt.
-        Arq = LogPath & "\Temp\credits.txt"
-        Arq += vbNewLine & "OS: " & My.Computer.Info.OSFullName & tamos & vbNewLine
-        Arq += "OS ver: " & My.Computer.Info.OSVersion & vbNewLine & "Culture: " & System.Globalization.CultureInfo.CurrentCulture.Name & vbNewLine
-        Arq += "Local language: " & System.Globalization.CultureInfo.CurrentCulture.ThreeLetterWindowsLanguageName & vbNewLine
-        Arq += "Short Date Format: " & System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern & vbNewLine
-        Arq += "AS Ver " & My.Application.Info.Version.ToString & tVers & vbNewLine
-        Arq += "Lang: " & My.Settings.Lang & vbNewLine
+        info = LogPath & "\Temp\credits.txt"
+        info += vbNewLine & "OS: " & My.Computer.Info.OSFullName & osBits & vbNewLine
+        info += "OS ver: " & My.Computer.Info.OSVersion & vbNewLine & "Culture: " & System.Globalization.CultureInfo.CurrentCulture.Name & vbNewLine
+        info += "Local language: " & System.Globalization.CultureInfo.CurrentCulture.ThreeLetterWindowsLanguageName & vbNewLine
+        info += "Short Date Format: " & System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern & vbNewLine
+        info += "AS Ver " & My.Application.Info.Version.ToString & processBits & vbNewLine
+        info += "Lang: " & My.Settings.Lang & vbNewLine
         ' Both the UI culture and the formatting culture are listed because they can differ.
-        Arq += "iso2: " & System.Globalization.CultureInfo.CurrentUICulture.TwoLetterISOLanguageName & vbNewLine
-        Arq += "CI: " & System.Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName & vbNewLine
-        Arq += "Date Short format: " & My.Settings.FormatoDate & vbNewLine
+        info += "iso2: " & System.Globalization.CultureInfo.CurrentUICulture.TwoLetterISOLanguageName & vbNewLine
+        info += "CI: " & System.Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName & vbNewLine
+        info += "Date Short format: " & My.Settings.FormatoDate & vbNewLine
 
         FrmError.PictureBox1.Image = SystemIcons.Information.ToBitmap
-        FrmError.lblErrorText.Text = Arq
+        FrmError.lblErrorText.Text = info
 
         ' .. Mostrar información de traza.
         FrmError.Show()
