@@ -77,7 +77,7 @@ Public Class FrmListO
         Dim comand As OleDbDataAdapter = Nothing
         Dim pathds As DataSet = Nothing
         Dim dt As DataTable = Nothing
-        Dim Commandcauset As OleDbCommandBuilder = Nothing
+        Dim CommandBuilder As OleDbCommandBuilder = Nothing
         Dim dr As DataRow = Nothing
         Dim i As Integer
 
@@ -97,7 +97,7 @@ Public Class FrmListO
             End If
 
 
-            Commandcauset = New OleDbCommandBuilder(comand)
+            CommandBuilder = New OleDbCommandBuilder(comand)
             pathds = New DataSet()
 
             '22 Gennaio 2016 --------------------------------------------------------------
@@ -157,8 +157,8 @@ Public Class FrmListO
             If Not (comand Is Nothing) Then
                 comand.Dispose()
             End If
-            If Not (Commandcauset Is Nothing) Then
-                Commandcauset.Dispose()
+            If Not (CommandBuilder Is Nothing) Then
+                CommandBuilder.Dispose()
             End If
             If Not (pathds Is Nothing) Then
                 pathds.Dispose()
@@ -372,7 +372,7 @@ Public Class FrmListO
         Dim pathds As DataSet = Nothing
         Dim dt As DataTable = Nothing
         Dim dr As DataRow = Nothing
-        Dim Commandcauset As OleDbCommandBuilder = Nothing
+        Dim CommandBuilder As OleDbCommandBuilder = Nothing
 
         Try
 
@@ -380,7 +380,7 @@ Public Class FrmListO
                                            connessione)
             pathdata.Open()
             comand = New OleDbDataAdapter("SELECT * FROM " & TY, pathdata)
-            Commandcauset = New OleDbCommandBuilder(comand)
+            CommandBuilder = New OleDbCommandBuilder(comand)
 
             pathds = New DataSet()
             '------------------------------------------------------------------------------
@@ -420,8 +420,8 @@ Public Class FrmListO
                 comand.Dispose()
             End If
 
-            If Not (Commandcauset Is Nothing) Then
-                Commandcauset.Dispose()
+            If Not (CommandBuilder Is Nothing) Then
+                CommandBuilder.Dispose()
             End If
             If Not (pathds Is Nothing) Then
                 pathds.Dispose()
@@ -464,7 +464,7 @@ Public Class FrmListO
         Dim pathds As DataSet = Nothing
         Dim dt As DataTable = Nothing
         Dim dr As DataRow = Nothing
-        Dim Commandcauset As OleDbCommandBuilder = Nothing
+        Dim CommandBuilder As OleDbCommandBuilder = Nothing
         Dim Caption As Boolean
 
         Try
@@ -473,7 +473,7 @@ Public Class FrmListO
                                            connessione)
             pathdata.Open()
             comand = New OleDbDataAdapter("SELECT * FROM " & TY, pathdata)
-            Commandcauset = New OleDbCommandBuilder(comand)
+            CommandBuilder = New OleDbCommandBuilder(comand)
 
             pathds = New DataSet()
             '------------------------------------------------------------------------------
@@ -516,8 +516,8 @@ Public Class FrmListO
                 comand.Dispose()
             End If
 
-            If Not (Commandcauset Is Nothing) Then
-                Commandcauset.Dispose()
+            If Not (CommandBuilder Is Nothing) Then
+                CommandBuilder.Dispose()
             End If
             If Not (pathds Is Nothing) Then
                 pathds.Dispose()
