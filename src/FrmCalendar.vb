@@ -76,7 +76,7 @@ Public Class FrmCalendar
                 ' Runs the scroll handler with the slider at its starting value 0 to set the three
                 ' months. Errors here are swallowed so the form still opens.
                 TrackBar1_Scroll(Nothing, Nothing)
-                Recurrencies()
+                MarkRecurrences()
             Catch ex As Exception
 
             End Try
@@ -137,7 +137,7 @@ Public Class FrmCalendar
             Me.MonthCalendar3.Footer.TextColor = System.Drawing.Color.Linen
         End If
         ' Highlights are applied again after every shift.
-        Recurrencies()
+        MarkRecurrences()
         ResumeLayout()
     End Sub
 
@@ -180,7 +180,7 @@ Public Class FrmCalendar
         End If
     End Sub
 
-    Private Sub Recurrencies()
+    Private Sub MarkRecurrences()
         CodePosition = 117
         ' Both arrays start empty, so with no recurrence data this returns before touching the
         ' calendars. idRecur must be at least as long as dateRecur, because it is read at the same

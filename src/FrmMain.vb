@@ -1065,8 +1065,8 @@ Public Class FrmMain
                         Else
 
 
-                            ' CreateBalloonTo finds the note by its text, not by the row.
-                            CreateBalloonTo(row.ItemArray(7).ToString)
+                            ' HighlightNote finds the note by its text, not by the row.
+                            HighlightNote(row.ItemArray(7).ToString)
 
                             'Chiudo stack
                             row.BeginEdit()
@@ -1115,7 +1115,7 @@ Public Class FrmMain
     ''' FrmPanel1 to FrmPanel9 creates any default instance not yet created. The sound plays
     ''' whether or not a note matched.
     ''' </summary>
-    Private Shared Sub CreateBalloonTo(ByVal messagi As String) 'Aprire post-it che indica avvenuto reminder
+    Private Shared Sub HighlightNote(ByVal messagi As String) 'Aprire post-it che indica avvenuto reminder
 
         CodePosition = 63
 
