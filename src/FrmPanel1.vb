@@ -867,11 +867,7 @@ Partial Public Class FrmPanel1
                 DR_Riga_Panel.Item(2) = Me.Width
                 DR_Riga_Panel.Item(3) = Me.Height
                 DR_Riga_Panel.Item(4) = Me.BackColor.ToArgb
-                Dim _TypeConverter As System.ComponentModel.TypeConverter = System.ComponentModel.TypeDescriptor.GetConverter(GetType(Font))
-                Dim _FontString As String = _TypeConverter.ConvertToString(My.Settings.P_Font)
                 DR_Riga_Panel.Item(5) = Me.txtTesto.Font.FontFamily.Name.Trim
-                _TypeConverter = Nothing
-                _FontString = Nothing
                 DR_Riga_Panel.Item(6) = CInt(Me.txtTesto.TextAlign)
                 DR_Riga_Panel.Item(7) = Me.txtTesto.Text
                 DR_Riga_Panel.Item(8) = 2
