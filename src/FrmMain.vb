@@ -2146,21 +2146,8 @@ Public Class FrmMain
 
         CodePosition = 80
 
-        ' Already enabled: nothing to change.
-        If EnabledToolStripMenuItem.Checked = True Then Exit Sub
-
-        If EnabledToolStripMenuItem.Checked = True Then
-
-            EnabledToolStripMenuItem.Checked = False
-            DisabledToolStripMenuItem.Checked = True
-
-            Dim value As Object = Nothing
-            value = My.Computer.Registry.GetValue(REG_EXE_STARTUP_KEY, Application.ProductName, Nothing)
-
-            ' DeleteValue with False does not throw when the value is already gone.
-            If Not value Is Nothing Then My.Computer.Registry.CurrentUser.OpenSubKey(REG_EXE_STARTUP_KEY2, True).DeleteValue(Application.ProductName, False)
-
-        Else
+        ' Clicked while already enabled, it changes nothing.
+        If EnabledToolStripMenuItem.Checked = False Then
 
             EnabledToolStripMenuItem.Checked = True
             DisabledToolStripMenuItem.Checked = False
@@ -2187,9 +2174,7 @@ Public Class FrmMain
 
         CodePosition = 81
 
-        ' Already disabled: nothing to change.
-        If DisabledToolStripMenuItem.Checked = True Then Exit Sub
-
+        ' Clicked while already disabled, it changes nothing.
         If EnabledToolStripMenuItem.Checked = True Then
 
 
@@ -2199,24 +2184,8 @@ Public Class FrmMain
             Dim value As Object = Nothing
             value = My.Computer.Registry.GetValue(REG_EXE_STARTUP_KEY, Application.ProductName, Nothing)
 
+            ' DeleteValue with False does not throw when the value is already gone.
             If Not value Is Nothing Then My.Computer.Registry.CurrentUser.OpenSubKey(REG_EXE_STARTUP_KEY2, True).DeleteValue(Application.ProductName, False)
-
-        Else
-
-            EnabledToolStripMenuItem.Checked = True
-            DisabledToolStripMenuItem.Checked = False
-
-            Dim value As Object = Nothing
-            value = My.Computer.Registry.GetValue(REG_EXE_STARTUP_KEY, Application.ProductName, Nothing)
-
-            If value Is Nothing Then
-
-                'NO Start With Windows Systems
-                RunAtWindowsToolStripMenuItem.Checked = True
-                My.Computer.Registry.CurrentUser.OpenSubKey(REG_EXE_STARTUP_KEY2, True).SetValue(Application.ProductName, Application.ExecutablePath)
-
-            End If
-
 
         End If
 
